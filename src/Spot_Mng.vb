@@ -1,0 +1,472 @@
+Imports System.IO
+Partial Public Class Spot_Mng
+    Inherits System.Windows.Forms.Form
+
+    Dim ccSpot As cls_MySpot '元件
+    Dim myPhClass As cls_photo
+    Dim newNodes As TreeNodeCollection
+    Public d_frmPath As String
+    Public pic_frmPath As String, pic_toPath As String
+    Dim frmPath As String, toPath As String, chkdNodes() As String, myAllDrives() As DriveInfo
+    Dim indSlash As Integer
+    Dim noRec_Name As String, msgResult As MsgBoxResult, str_exMessage1 As String
+
+    Public WithEvents fldrBrwsDialog As System.Windows.Forms.FolderBrowserDialog
+
+#Region "匯出類別"
+    Private Sub btnClassOut_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClassOut.Click
+        Dim selClassCount As Integer
+        Dim selClasses As ListBox.SelectedObjectCollection
+        Dim i As Integer, r As Integer
+        Dim new_p As String
+        selClasses = Me.lsb_spotClass.SelectedItems
+        selClassCount = selClasses.Count
+        r = selClasses.Count - 1
+        Dim m As Integer = 0
+        Dim chk_toPath As String = ""
+        Dim allcps() As String
+        ' The array holds one slot per selected class. With nothing selected r is -1 and the array
+        ' is empty.
+        ReDim allcps(r)
+        If d_frmPath = "" Then
+            MsgBox("請先點選欲匯出類別的來源路徑")
+            Exit Sub
+        End If
+        sfDialog.InitialDirectory = "c:\"
+        sfDialog.Filter = "景點檔 (*.pan)|*.pan"
+        sfDialog.Title = "請選擇您要匯出的儲存位置"
+        If selClassCount > 0 Then
+            ' The first selected class name is put in as the default file name so the chosen
+            ' folder can be recovered from the returned path.
+            sfDialog.FileName = selClasses.Item(0)  '將欲匯出的類別先以預設附加在目的路徑的檔名上
+            Dim str_ovrfile As String
+            If sfDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' The prefilled file name is stripped back off to get the target folder. For
+                ' example, "E:\photoFile\Food.pan" minus "Food.pan" gives "E:\photoFile\", and
+                ' every selected class is written there.
+                new_p = sfDialog.FileName.Replace(selClasses.Item(0), "")   '儲存在掌機卡的路徑
+                ' This first pass copies nothing. It only collects the names already present at
+                ' the destination, so the user is told about all clashes at once before anything
+                ' is written.
+                For i = 0 To r
+                    ' Doubled separators are collapsed. When d_frmPath is a root such as "E:\",
+                    ' adding "\Food.pan" gives "E:\\Food.pan", which becomes "E:\Food.pan".
+                    frmPath = (d_frmPath + "\" + selClasses.Item(i)).Replace("\\", "\")
+                    toPath = (new_p + selClasses.Item(i)).Replace("\\", "\")
+                    If File.Exists(toPath) Then
+                        chk_toPath = chk_toPath + vbNewLine + selClasses.Item(i)
+                    End If
+                Next
+                ' There are no clashes here, so the copy without overwrite is used for every
+                ' selected class.
+                If chk_toPath = "" Then
+                    For i = 0 To r
+                        frmPath = (d_frmPath + "\" + selClasses.Item(i)).Replace("\\", "\")
+                        toPath = (new_p + selClasses.Item(i)).Replace("\\", "\")
+                        '匯出未存在的單檔
+                        File.Copy(frmPath, toPath)
+                        m += 1
+                    Next
+                    ' One exported class gets a message naming it, and several get a general
+                    ' message.
+                    If m = 1 Then
+                        MsgBox("<" & selClasses.Item(0).ToString.Trim & ">類別已匯出成功!")
+                    ElseIf m > 1 Then
+                        MsgBox("全部類別已匯出成功!")
+                    End If
+                Else '判斷目的路徑下有無檔名的單檔存在，存在則詢問是否取代原有單檔
+                    ' Yes overwrites every clash, No asks about each existing file, and Cancel
+                    ' copies no class files.
+                    msgResult = MsgBox("是否一次匯出全部選取的類別?" & vbNewLine & "以下類別已存在(已存在的類別將被覆蓋)：" & vbNewLine & chk_toPath, MsgBoxStyle.YesNoCancel)
+                    If msgResult = MsgBoxResult.Yes Then '全部相同檔名的單檔都會被取代
+                        For i = 0 To r
+                            frmPath = (d_frmPath + "\" + selClasses.Item(i)).Replace("\\", "\")
+                            toPath = (new_p + selClasses.Item(i)).Replace("\\", "\")
+                            ' A file cannot be copied onto itself with overwrite, so an identical
+                            ' source and destination is skipped. It is still counted in m, so the
+                            ' success message still appears.
+                            If Not frmPath.Trim = toPath.Trim Then
+                                File.Copy(frmPath, toPath, True)
+                            End If
+                            m += 1
+                        Next
+                        If m = 1 Then
+                            MsgBox("<" & selClasses.Item(0).ToString.Trim & ">類別已匯出且覆蓋成功!")
+                        ElseIf m > 1 Then
+                            MsgBox("全部類別已匯出且覆蓋成功!")
+                        End If
+                    ElseIf msgResult = MsgBoxResult.No Then '同一目錄下，檔名相同的單檔保留不取代
+                        For i = 0 To r
+                            frmPath = (d_frmPath + "\" + selClasses.Item(i)).Replace("\\", "\")
+                            toPath = (new_p + selClasses.Item(i)).Replace("\\", "\")
+                            If File.Exists(toPath) Then
+                                msgResult = MsgBox("<" + selClasses.Item(i) + ">已存在，是否要覆寫原檔案?", MsgBoxStyle.YesNo)
+                                If msgResult = MsgBoxResult.Yes Then
+                                    If Not frmPath.Trim = toPath.Trim Then
+                                        '若檔案已存在，則直接蓋掉
+                                        File.Copy(frmPath, toPath, True)
+                                    End If
+                                    MsgBox("<" + selClasses.Item(i) + ">類別已匯出且覆寫成功!")
+                                End If
+                            Else
+                                '匯出未存在的單檔
+                                File.Copy(frmPath, toPath)
+                                MsgBox("<" + selClasses.Item(i) + ">類別已匯出成功!")
+                            End If
+                        Next
+                    End If
+                End If
+                ' This runs after every branch above, including Cancel, so the pictures of all
+                ' selected classes are always copied to the same folder.
+                For i = 0 To selClasses.Count - 1
+                    allcps(i) = selClasses.Item(i).ToString
+                Next
+                cpy_Pictures(d_frmPath, allcps, new_p)
+            End If
+        Else
+            MsgBox("未選取要匯出的來源類別!")
+        End If
+    End Sub
+#End Region '類別匯出
+    Public Sub upd_spotName(ByVal Path As String)
+        Dim i As Integer = 0
+        Dim c As Integer = 0, s As Integer = 0
+        Dim b() As String
+        lsb_spotName.Items.Clear()
+        ' The list is cleared first, so an empty result leaves only the noRec_Name entry.
+        b = ccSpot.getSpots(frmPath)
+        If b.Length = 0 Then '如果傳回值不是數字，表示該檔有被使用中，所以就不用更新景點list
+            lsb_spotName.Items.Add(noRec_Name)
+            Exit Sub
+        Else
+            c = b.Length - 1
+            For i = 0 To c
+                ' Empty entries in the returned array are skipped.
+                If b(i) <> Nothing Then
+                    lsb_spotName.Sorted = True
+                    btn_UpDown.ImageIndex = 0
+                    lsb_spotName.Items.Add(b(i))
+                End If
+            Next
+        End If
+    End Sub
+    Private Sub btnDirIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDirIn.Click
+        Dim fromPath As String = "", toPath As String = "", enterPath As String = ""
+        fldrBrwsDialog.Description = "請選取要匯入的來源檔"
+        fldrBrwsDialog.ShowNewFolderButton = False
+        Try
+            If d_frmPath Is Nothing Or d_frmPath = "" Then
+                MsgBox("您未選取要匯入的目的路徑")
+                Exit Sub
+            Else
+                If fldrBrwsDialog.ShowDialog = Windows.Forms.DialogResult.OK Then 'ShowDialog會跳出小視窗傳回DialogResult.OK
+                    If fldrBrwsDialog.SelectedPath Is Nothing Or trv_FileMng.SelectedNode Is Nothing Then
+                        MsgBox("請正確選取匯入目錄的來源檔及目的路徑!")
+                        Exit Sub
+                    Else
+                        fromPath = fldrBrwsDialog.SelectedPath.Replace("\\", "\")
+                        indSlash = fromPath.LastIndexOf("\")
+                        ' The last path segment becomes the folder name at the destination. For
+                        ' example, "D:\data\photoFile" gives "photoFile", which is appended to the
+                        ' selected tree node's path.
+                        enterPath = fromPath.Substring(indSlash + 1)
+                        toPath = (trv_FileMng.SelectedNode.FullPath & "\" & enterPath).Replace("\\", "\")
+                        If fromPath = "" Or toPath = "" Then
+                            MsgBox("請正確選取匯入目錄的來源路徑及目的路徑!")
+                            Exit Sub
+                        End If
+                        ' Copying a folder onto itself is refused before any copy is tried.
+                        If Not fromPath = toPath Then
+                            If Directory.Exists(fromPath) Then '如果來源目錄存在，才執行複製
+                                If Directory.Exists(toPath) Then '如果目的路徑下有同名的檔案，則詢問要不要取代為選取的檔案
+                                    msgResult = MsgBox("目的路徑下已存在" & enterPath & "資料夾，請選擇是否覆蓋原資料夾或取消匯入?", vbOKCancel)
+                                    If msgResult = vbOK Then
+                                        ' Overwriting merges into the existing folder. Files with
+                                        ' the same name are replaced, and files only at the
+                                        ' destination are kept.
+                                        My.Computer.FileSystem.CopyDirectory(fromPath, toPath, True)
+                                        MsgBox(enterPath & "目錄已匯入並覆蓋成功!")
+                                    Else
+                                        Exit Sub
+                                    End If
+                                Else
+                                    My.Computer.FileSystem.CopyDirectory(fromPath, toPath)
+                                    MsgBox(enterPath & "目錄已匯入成功!")
+                                End If
+                            End If
+                        Else
+                            MsgBox("匯入目錄的來源路徑和目的路徑相同!")
+                        End If
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            ' Only an exception whose message matches str_exMessage1 is reported. Any other
+            ' exception ends the handler with no message.
+            If ex.Message = str_exMessage1 Then
+                MsgBox("目標目錄在來源目錄底下，請重新選取目錄!")
+            End If
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The folder selected in trv_FileMng is copied under the folder picked in the dialog, keeping
+    ''' its own name.
+    ''' </summary>
+    Private Sub btnDirOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDirOut.Click
+        Dim fromPath As String = "", toPath As String = "", enterPath As String = ""
+        fldrBrwsDialog.Description = "請選取要匯出的目的路徑" & vbNewLine
+        fldrBrwsDialog.Description += "若是要匯至SD卡中，請確認此目錄名稱為<photoFile>，且所有景點檔和圖檔皆包含其中。" & vbNewLine
+        fldrBrwsDialog.ShowNewFolderButton = False
+        Try
+            If d_frmPath Is Nothing Or d_frmPath = "" Then
+                MsgBox("您未選取要匯出的來源檔")
+                Exit Sub
+            End If
+            Dim d As New DirectoryInfo(d_frmPath)
+            If d.Attributes <> FileAttributes.Directory Then '這表示來源根目錄是一個SD卡，抓下來的話不能包含系統目錄
+                MsgBox("請選取目錄，而非磁碟區，謝謝!")
+                Exit Sub
+            End If
+            Dim myDrv As New DriveInfo(d_frmPath)
+            Dim dri As DriveInfo
+            ' A drive root such as "E:\" matches DriveInfo.Name and is refused, so a whole card is
+            ' never copied.
+            For Each dri In myAllDrives
+                If d_frmPath = dri.Name Then
+                    MsgBox("請選取目錄，而非磁碟區，謝謝!")
+                    Exit Sub
+                End If
+            Next
+            '檢查目的路徑有無選取、來源和目的路徑一不一樣
+            If fldrBrwsDialog.ShowDialog = Windows.Forms.DialogResult.OK Then 'ShowDialog會跳出小視窗傳回DialogResult.OK
+                If fldrBrwsDialog.SelectedPath Is Nothing Or trv_FileMng.SelectedNode Is Nothing Then
+                    MsgBox("請正確選取匯出目錄的來源檔及目的路徑!")
+                    Exit Sub
+                Else
+                    fromPath = trv_FileMng.SelectedNode.FullPath.Replace("\\", "\")
+                    indSlash = fromPath.LastIndexOf("\")
+                    enterPath = fromPath.Substring(indSlash + 1)
+                    ' For example, the node "E:\photoFile" and the chosen folder "C:\backup" give
+                    ' "C:\backup\photoFile".
+                    toPath = (fldrBrwsDialog.SelectedPath & "\" & enterPath).Replace("\\", "\")
+                    If fromPath = "" Or toPath = "" Then
+                        MsgBox("請正確選取匯出目錄的來源路徑及目的路徑!")
+                        Exit Sub
+                    End If
+                    If Not fromPath = toPath Then
+                        If Directory.Exists(fromPath) Then '如果來源目錄存在，才執行複製
+                            If Directory.Exists(toPath) Then '如果目的路徑下有同名的檔案，則詢問要不要取代為選取的檔案
+                                msgResult = MsgBox("目的路徑下已存在" & enterPath & "資料夾，請選擇是否覆蓋原資料夾或取消匯出?", vbOKCancel)
+                                If msgResult = vbOK Then
+                                    My.Computer.FileSystem.CopyDirectory(fromPath, toPath, True)
+                                    MsgBox(enterPath & "目錄已匯入並覆蓋成功!")
+                                Else
+                                    Exit Sub '否就離開
+                                End If
+                            Else
+                                My.Computer.FileSystem.CopyDirectory(fromPath, toPath)
+                                MsgBox(enterPath & "目錄已匯出成功!")
+                            End If
+                        End If
+                    Else
+                        MsgBox("匯出目錄的來源路徑和目的路徑相同!")
+                        Exit Sub
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            If ex.Message = str_exMessage1 Then
+                MsgBox("目標目錄在來源目錄底下，請重新選取目錄!")
+            End If
+        End Try
+    End Sub
+
+    Private Sub btnBrwsPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrwsPic.Click
+        Dim fullPicPath As String = "", fullPicName As String = "", picName As String = txt_PhotoName.Text.ToString.Trim
+        Dim picLoc As String = ""
+        ofDialog.InitialDirectory = "c:\"
+        ofDialog.Filter = "影像檔 (*.BMP;*.JPG)|*.BMP;*.JPG" '限制開檔檔副檔名
+        ofDialog.Title = "請選擇您要瀏覽的圖檔"
+        ofDialog.Multiselect = False
+        If ofDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            fullPicPath = ofDialog.FileName
+            If Not fullPicPath = "" Then
+                indSlash = fullPicPath.LastIndexOf("\")
+                ' Only the file name after the last backslash goes into the text box. The full
+                ' path stays in ImageLocation.
+                fullPicName = (fullPicPath.Substring(indSlash + 1))
+                If File.Exists(fullPicPath) Then
+                    Me.pcb_BrwsPic.ImageLocation = fullPicPath
+                    txt_PhotoName.Text = fullPicName
+                End If
+            Else
+                MsgBox("未選取要瀏覽的圖檔!")
+            End If
+        End If
+        '下面來判斷txt.photoname存不存在於pictureBox，不過已選到檔的話，是不可能不存在於pcb
+        If Not pcb_BrwsPic.ImageLocation Is Nothing Then
+            picLoc = pcb_BrwsPic.ImageLocation.Trim
+            indSlash = picLoc.LastIndexOf("\")
+            If Not picLoc = "" And indSlash >= 0 Then
+                fullPicName = picLoc.Substring(indSlash + 1)
+            End If
+        End If
+    End Sub
+
+#Region "選取照片"
+    Private Sub txt_PhotoName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_PhotoName.GotFocus
+        txt_PhotoName.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' The preview follows the typed name. An empty name, or a name not found under d_frmPath,
+    ''' clears the picture.
+    ''' </summary>
+    Private Sub txt_PhotoName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_PhotoName.LostFocus
+        Dim picName As String = Me.txt_PhotoName.Text.ToString.Trim
+        Dim picPath As String = "", picLoc As String = ""
+        If picName = "" Then
+            If Not Me.pcb_BrwsPic.Image Is Nothing Then
+                ' The old image is disposed before it is dropped so its bitmap resources are
+                ' released at once.
+                Me.pcb_BrwsPic.Image.Dispose()
+                Me.pcb_BrwsPic.Image = Nothing
+            End If
+        Else
+            ' The name is looked up only under d_frmPath, not in the folder where the browse
+            ' dialog found it.
+            picPath = Me.d_frmPath & "\" & picName
+            If File.Exists(picPath) Then
+                pcb_BrwsPic.ImageLocation = picPath
+            Else
+                If Not pcb_BrwsPic.Image Is Nothing Then
+                    pcb_BrwsPic.Image.Dispose()
+                    pcb_BrwsPic.Image = Nothing
+                End If
+            End If
+        End If
+    End Sub
+#End Region
+
+    Private Sub txt_Building_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Building.GotFocus
+        txt_Building.SelectAll()
+    End Sub
+
+    Private Sub txt_ClassName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_ClassName.GotFocus
+        txt_ClassName.SelectAll()
+    End Sub
+
+    Private Sub txt_Tel_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Tel.GotFocus
+        txt_Tel.SelectAll()
+    End Sub
+
+    Private Sub txt_Address_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Address.GotFocus
+        txt_Address.SelectAll()
+    End Sub
+
+    Private Sub rct_Info_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles rct_Info.GotFocus
+    End Sub
+
+    ''' <summary>
+    ''' Both path pairs and the label are reset before the two trees are rebuilt from scratch.
+    ''' </summary>
+    Private Sub btnReload2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReload2.Click
+        pic_frmPath = ""
+        pic_toPath = ""
+        frmPath = ""
+        toPath = ""
+
+        lbl_shwNowPath.Text = ""
+        trv_FrmPicMng.Nodes.Clear()
+        trv_ToPicMng.Nodes.Clear()
+
+        '資料來源
+        newNodes = myPhClass.shw_Folders("trv_FrmPicMng")
+        ' The nodes are copied out and the source collection is cleared before AddRange. A
+        ' TreeNode can belong to only one tree, and adding a node that still has an owner throws.
+        Dim nodes(newNodes.Count - 1) As TreeNode
+        newNodes.CopyTo(nodes, 0)
+        newNodes.Clear()
+        trv_FrmPicMng.Nodes.AddRange(nodes)
+
+        '資料目的
+        newNodes = myPhClass.shw_Folders("trv_ToPicMng")
+        newNodes.CopyTo(nodes, 0)
+        newNodes.Clear()
+        trv_ToPicMng.Nodes.AddRange(nodes)
+
+        lsb_PicFile.Items.Clear()
+    End Sub
+
+    Private Sub trv_FrmPicMng_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_FrmPicMng.AfterCheck
+        Dim PathsIndex As Integer
+
+        PathsIndex = chkdNodes.Length
+    End Sub
+
+    Private Sub trv_FrmPicMng_AfterExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_FrmPicMng.AfterExpand
+        ' Redraw is held off while AddDirectories fills in the child folders of the expanded node.
+        trv_FrmPicMng.BeginUpdate()
+        '傳來源節點過去
+        myPhClass.AddDirectories(e.Node)
+        trv_FrmPicMng.EndUpdate()
+    End Sub
+
+    Private Sub trv_FrmPicMng_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_FrmPicMng.AfterSelect
+        ' The path is stored before ShowPics runs, so the label shows the folder whose pictures
+        ' are listed.
+        Me.pic_frmPath = e.Node.FullPath
+        Me.ShowPics(e.Node.FullPath)
+        Me.lbl_shwNowPath.Text = pic_frmPath
+    End Sub
+
+    Private Sub trv_ToPicMng_AfterExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_ToPicMng.AfterExpand
+        trv_ToPicMng.BeginUpdate()
+        '傳目的節點過去
+        myPhClass.AddDirectories(e.Node)
+        trv_ToPicMng.EndUpdate()
+    End Sub
+
+    ''' <summary>
+    ''' The button caption holds the state. "清除全選" means everything is currently selected, so the
+    ''' next click clears the list.
+    ''' </summary>
+    Private Sub btn_SelAllPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_SelAllPic.Click
+        Dim i As Integer = 0
+
+        If Me.btn_SelAllPic.Text = "清除全選" Then
+            '清除所有選擇
+            Me.btn_SelAllPic.Text = "全選"
+            For i = 0 To Me.lsb_PicFile.Items.Count - 1
+                Me.lsb_PicFile.SetSelected(i, False)
+            Next
+        Else
+            '全選
+            Me.btn_SelAllPic.Text = "清除全選"
+            ' Each SetSelected call raises SelectedIndexChanged, which rewrites the caption. The
+            ' caption after the last item comes from that handler.
+            For i = 0 To Me.lsb_PicFile.Items.Count - 1
+                Me.lsb_PicFile.SetSelected(i, True)
+            Next
+        End If
+    End Sub
+
+    Private Sub trv_ToPicMng_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_ToPicMng.AfterSelect
+        Me.pic_toPath = e.Node.FullPath
+    End Sub
+
+    Private Sub lsb_PicFile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsb_PicFile.SelectedIndexChanged
+        Dim selCount As Integer
+        Dim selPics As ListBox.SelectedObjectCollection
+        selPics = Me.lsb_PicFile.SelectedItems
+        selCount = selPics.Count
+        ' An empty list counts as all selected because 0 equals 0, so the caption becomes "清除全選".
+        If Me.lsb_PicFile.Items.Count = selCount Then
+            Me.btn_SelAllPic.Text = "清除全選"
+        Else
+            Me.btn_SelAllPic.Text = "全選"
+        End If
+    End Sub
+
+End Class
