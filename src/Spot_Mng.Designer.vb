@@ -1,6 +1,22 @@
 Partial Class Spot_Mng
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -1679,4 +1695,30 @@ Partial Class Spot_Mng
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents BGWorker_R2_SendToSD As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BGWorker_R2_deComprs As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents btn_ClrPos As System.Windows.Forms.Button
+    Friend WithEvents btn_LoadMap As System.Windows.Forms.Button
+    Friend WithEvents btn_selPath As System.Windows.Forms.Button
+    Friend WithEvents lbl_Correct As System.Windows.Forms.Label
+    Friend WithEvents lbl_FileCnt As System.Windows.Forms.Label
+    Friend WithEvents lbl_IfChosen As System.Windows.Forms.Label
+    Friend WithEvents lbl_SDFileCnt As System.Windows.Forms.Label
+    Friend WithEvents lbl_SDInfo As System.Windows.Forms.Label
+    Friend WithEvents lbl_SDPath As System.Windows.Forms.Label
+    Friend WithEvents lbl_desPath As System.Windows.Forms.Label
+    Friend WithEvents lbl_statusMsg As System.Windows.Forms.Label
 End Class

@@ -10,6 +10,9 @@ Partial Public Class Spot_Mng
     Dim frmPath As String, toPath As String, chkdNodes() As String, myAllDrives() As DriveInfo
     Dim indSlash As Integer
     Dim noRec_Name As String, msgResult As MsgBoxResult, str_exMessage1 As String
+    Dim fName As String, statusMsg As String, passFiles As String, percentComplete As Integer
+    Private MelbetecMap As String = "MelbetecMap", MelbetecNavi As String = "MelbetecNavi"
+    Private MapList As String = "MapList.txt", NaviList As String = "NaviList.txt"
 
     Public WithEvents fldrBrwsDialog As System.Windows.Forms.FolderBrowserDialog
 
@@ -467,6 +470,44 @@ Partial Public Class Spot_Mng
         Else
             Me.btn_SelAllPic.Text = "全選"
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the *.jpg and *.bmp file names of the folder, as btnCheck looks for them.
+    ''' </summary>
+    Public Sub ShowPics(ByVal folder As String)
+        lsb_PicFile.Items.Clear()
+        For Each pattern As String In New String() {"*.jpg", "*.bmp"}
+            For Each pic As FileInfo In New DirectoryInfo(folder).GetFiles(pattern)
+                lsb_PicFile.Items.Add(pic.Name)
+            Next
+        Next
+    End Sub
+
+    ' 清除解壓縮(1)或傳送至SD卡(2)的結果
+    Public Sub del_Info(ByVal n As Integer)
+        If n = 1 Then
+            lbl_desPath.Text = "" : lbl_FileCnt.Text = "" : lbl_Correct.Text = ""
+        Else
+            lbl_SDPath.Text = "" : lbl_SDFileCnt.Text = "" : lbl_SDInfo.Text = ""
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Copies the pictures that the spots of the class files use from fromFolder to toFolder. A
+    ''' picture already there is kept and a missing one is skipped.
+    ''' </summary>
+    Public Sub cpy_Pictures(ByVal fromFolder As String, ByVal classFiles() As String, ByVal toFolder As String)
+        Dim srcPhoto As String, desPhoto As String
+        For Each classFile As String In classFiles
+            For Each photo As String In ccSpot.getPhotos(fromFolder & "\" & classFile)
+                srcPhoto = fromFolder & "\" & photo
+                desPhoto = toFolder & "\" & photo
+                If photo <> "" And File.Exists(srcPhoto) And Not File.Exists(desPhoto) Then
+                    File.Copy(srcPhoto, desPhoto)
+                End If
+            Next
+        Next
     End Sub
 
 End Class
