@@ -302,7 +302,7 @@ Partial Public Class Spot_Mng
 
     End Sub
 
-    Private Sub btn_selPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn_selPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_selPath.Click
 
         Dim init_Path As String = ""
 

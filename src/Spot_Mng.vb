@@ -16,6 +16,83 @@ Partial Public Class Spot_Mng
 
     Public WithEvents fldrBrwsDialog As System.Windows.Forms.FolderBrowserDialog
 
+    Private Sub Spot_Mng_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        myPhClass = New cls_photo
+        ccSpot = New cls_MySpot
+        myAllDrives = DriveInfo.GetDrives()
+        noRec_Name = "(無景點資料)"
+        str_exMessage1 = "Could not complete operation since target directory is under source directory."
+        statusMsg = lbl_statusMsg.Text
+        lbl_chkPath.Text = My.Settings.chkPath
+        txt_Loc.Text = My.Settings.exePath
+        btnReload_Click(sender, e)
+        btnReload2_Click(sender, e)
+    End Sub
+
+    Private Sub btnReload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReload.Click
+        d_frmPath = ""
+        trv_FileMng.Nodes.Clear()
+        newNodes = myPhClass.shw_Folders("trv_FileMng")
+        Dim nodes(newNodes.Count - 1) As TreeNode
+        newNodes.CopyTo(nodes, 0)
+        newNodes.Clear()
+        trv_FileMng.Nodes.AddRange(nodes)
+        lsb_spotClass.Items.Clear()
+        lsb_spotName.Items.Clear()
+    End Sub
+
+    Private Sub trv_FileMng_AfterExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_FileMng.AfterExpand
+        trv_FileMng.BeginUpdate()
+        myPhClass.AddDirectories(e.Node)
+        trv_FileMng.EndUpdate()
+    End Sub
+
+    Private Sub trv_FileMng_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_FileMng.AfterSelect
+        d_frmPath = e.Node.FullPath.Replace("/\", "/")
+        ShowClasses()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the class files of d_frmPath with their ".pan"; the spot list is emptied.
+    ''' </summary>
+    Public Sub ShowClasses()
+        lsb_spotClass.Items.Clear()
+        lsb_spotName.Items.Clear()
+        For Each pan As FileInfo In New DirectoryInfo(d_frmPath).GetFiles("*.pan")
+            lsb_spotClass.Items.Add(pan.Name)
+        Next
+    End Sub
+
+    Private Sub lsb_spotClass_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsb_spotClass.SelectedIndexChanged
+        If lsb_spotClass.SelectedItem Is Nothing Then Exit Sub
+        fName = lsb_spotClass.SelectedItem.ToString().Replace(".pan", "")
+        txt_ClassName.Text = fName
+        upd_spotName(d_frmPath & "\" & lsb_spotClass.SelectedItem)
+    End Sub
+
+    Private Sub btn_SelAllClass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_SelAllClass.Click
+        sel_All(btn_SelAllClass, lsb_spotClass)
+    End Sub
+
+    Private Sub btn_SelAllName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_SelAllName.Click
+        sel_All(btn_SelAllName, lsb_spotName)
+    End Sub
+
+    ''' <summary>
+    ''' As btn_SelAllPic: the caption "清除全選" clears the list, "全選" selects every item.
+    ''' </summary>
+    Private Sub sel_All(ByVal btn As Button, ByVal lsb As ListBox)
+        Dim sel As Boolean = (btn.Text <> "清除全選")
+        btn.Text = IIf(sel, "清除全選", "全選")
+        For i As Integer = 0 To lsb.Items.Count - 1
+            lsb.SetSelected(i, sel)
+        Next
+    End Sub
+
+    Private Sub tbc_Version_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbc_Version.Click
+        lbl_VerCont.Text = My.Application.Info.ProductName & " " & My.Application.Info.Version.ToString()
+    End Sub
+
 #Region "匯出類別"
     Private Sub btnClassOut_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClassOut.Click
         Dim selClassCount As Integer
@@ -137,7 +214,7 @@ Partial Public Class Spot_Mng
         Dim b() As String
         lsb_spotName.Items.Clear()
         ' The list is cleared first, so an empty result leaves only the noRec_Name entry.
-        b = ccSpot.getSpots(frmPath)
+        b = ccSpot.getSpots(Path)
         If b.Length = 0 Then '如果傳回值不是數字，表示該檔有被使用中，所以就不用更新景點list
             lsb_spotName.Items.Add(noRec_Name)
             Exit Sub
@@ -168,7 +245,7 @@ Partial Public Class Spot_Mng
                         Exit Sub
                     Else
                         fromPath = fldrBrwsDialog.SelectedPath.Replace("\\", "\")
-                        indSlash = fromPath.LastIndexOf("\")
+                        indSlash = fromPath.LastIndexOfAny("\/".ToCharArray())
                         ' The last path segment becomes the folder name at the destination. For
                         ' example, "D:\data\photoFile" gives "photoFile", which is appended to the
                         ' selected tree node's path.
@@ -339,7 +416,7 @@ Partial Public Class Spot_Mng
         Else
             ' The name is looked up only under d_frmPath, not in the folder where the browse
             ' dialog found it.
-            picPath = Me.d_frmPath & "\" & picName
+            picPath = (Me.d_frmPath & "\" & picName).Replace("\", Path.DirectorySeparatorChar)
             If File.Exists(picPath) Then
                 pcb_BrwsPic.ImageLocation = picPath
             Else
@@ -419,8 +496,8 @@ Partial Public Class Spot_Mng
     Private Sub trv_FrmPicMng_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_FrmPicMng.AfterSelect
         ' The path is stored before ShowPics runs, so the label shows the folder whose pictures
         ' are listed.
-        Me.pic_frmPath = e.Node.FullPath
-        Me.ShowPics(e.Node.FullPath)
+        Me.pic_frmPath = e.Node.FullPath.Replace("/\", "/")
+        Me.ShowPics(e.Node.FullPath.Replace("/\", "/"))
         Me.lbl_shwNowPath.Text = pic_frmPath
     End Sub
 
@@ -456,7 +533,7 @@ Partial Public Class Spot_Mng
     End Sub
 
     Private Sub trv_ToPicMng_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv_ToPicMng.AfterSelect
-        Me.pic_toPath = e.Node.FullPath
+        Me.pic_toPath = e.Node.FullPath.Replace("/\", "/")
     End Sub
 
     Private Sub lsb_PicFile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsb_PicFile.SelectedIndexChanged

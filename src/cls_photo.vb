@@ -1291,8 +1291,8 @@ Public Class cls_photo
         Dim Node As TreeNode
         Dim TravelNodePath As String
 
-        ' 上層的頁面
-        TravelNodePath = tn.FullPath
+        ' 上層的頁面 (the tree joins a root such as "/" to its folders with "\": "/\tmp" is "/tmp")
+        TravelNodePath = tn.FullPath.Replace("/\", "/")
 
         ' 初始化
         SubDirName = New DirectoryInfo(TravelNodePath)
@@ -1333,8 +1333,8 @@ Public Class cls_photo
         Dim Node As TreeNode
         Dim TravelNodePath As String
 
-        ' 上層的頁面
-        TravelNodePath = tn.FullPath
+        ' 上層的頁面 (the tree joins a root such as "/" to its folders with "\": "/\tmp" is "/tmp")
+        TravelNodePath = tn.FullPath.Replace("/\", "/")
 
         ' 初始化
         tn.Nodes.Clear()

@@ -320,7 +320,7 @@ Partial Public Class Spot_Mng
         showPicName = Me.lsb_UnusedPics.SelectedItem.ToString.Replace("*", "").Trim
         Dim filesRealname As String = ""
         chkPath = lbl_chkPath.Text.Trim()
-        filesRealname = chkPath + "\" + showPicName
+        filesRealname = (chkPath + "\" + showPicName).Replace("\", System.IO.Path.DirectorySeparatorChar)
         pcb_ViewPic.ImageLocation = filesRealname
     End Sub
 
