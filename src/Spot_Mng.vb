@@ -11,6 +11,7 @@ Partial Public Class Spot_Mng
     Dim indSlash As Integer
     Dim noRec_Name As String, msgResult As MsgBoxResult, str_exMessage1 As String
     Dim fName As String, statusMsg As String, passFiles As String, percentComplete As Integer
+    Dim cityList As New Dictionary(Of String, String()) ' 縣市 -> 鄉鎮市區 (Area.txt)
     Private MelbetecMap As String = "MelbetecMap", MelbetecNavi As String = "MelbetecNavi"
     Private MapList As String = "MapList.txt", NaviList As String = "NaviList.txt"
 
@@ -25,6 +26,17 @@ Partial Public Class Spot_Mng
         statusMsg = lbl_statusMsg.Text
         lbl_chkPath.Text = My.Settings.chkPath
         txt_Loc.Text = My.Settings.exePath
+        For Each line As String In File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Area.txt"))
+            Dim parts() As String = line.Split(":"c)
+            If parts(0) = "區碼" Then
+                cbo_AreaCode.Items.AddRange(parts(1).Split(","c))
+            Else
+                cityList(parts(0)) = parts(1).Split(","c)
+                cbo_County.Items.Add(parts(0))
+            End If
+        Next
+        cbo_AreaCode.SelectedIndex = 0
+        cbo_County.SelectedIndex = 0
         btnReload_Click(sender, e)
         btnReload2_Click(sender, e)
     End Sub
@@ -372,7 +384,7 @@ Partial Public Class Spot_Mng
         If ofDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             fullPicPath = ofDialog.FileName
             If Not fullPicPath = "" Then
-                indSlash = fullPicPath.LastIndexOf("\")
+                indSlash = fullPicPath.LastIndexOfAny("\/".ToCharArray())
                 ' Only the file name after the last backslash goes into the text box. The full
                 ' path stays in ImageLocation.
                 fullPicName = (fullPicPath.Substring(indSlash + 1))
@@ -586,5 +598,196 @@ Partial Public Class Spot_Mng
             Next
         Next
     End Sub
+
+#Region "景點內容"
+    Private Sub lsb_spotName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsb_spotName.SelectedIndexChanged
+        If lsb_spotName.SelectedItem Is Nothing OrElse lsb_spotName.SelectedItem = noRec_Name Then Exit Sub
+        Dim spot As cls_MySpot.panSpot = ccSpot.getSpotDetails(d_frmPath & "\" & fName & ".pan", lsb_spotName.SelectedItem)
+        txt_Building.Text = ccSpot.toText(spot.nBuilding)
+        txt_PhotoName.Text = ccSpot.toText(spot.nPhoto)
+        txt_PhotoName_LostFocus(sender, e)
+        txt_ClassName.Text = ccSpot.toText(spot.nClass)
+        cbo_AreaCode.SelectedIndex = Math.Max(0, cbo_AreaCode.FindStringExact(ccSpot.toText(spot.nAreaCode)))
+        txt_Tel.Text = ccSpot.toText(spot.nTel)
+        cbo_County.SelectedIndex = Math.Max(0, cbo_County.FindStringExact(ccSpot.toText(spot.nCounty)))
+        cbo_City.SelectedIndex = Math.Max(0, cbo_City.FindStringExact(ccSpot.toText(spot.nCity)))
+        txt_Address.Text = ccSpot.toText(spot.nAddress)
+        rct_Info.Text = ccSpot.toText(spot.nInfo)
+        set_Degrees(spot.Longi, nud_1, nud_2, nud_3)
+        set_Degrees(spot.Lati, nud_4, nud_5, nud_6)
+    End Sub
+
+    ''' <summary>
+    ''' Splits degrees into degrees, minutes and seconds (two decimals), as get_Degrees joins them.
+    ''' A value outside a box's range is held at its bound.
+    ''' </summary>
+    Private Sub set_Degrees(ByVal degrees As Double, ByVal nudDeg As NumericUpDown, ByVal nudMin As NumericUpDown, ByVal nudSec As NumericUpDown)
+        Dim sec As Decimal = CDec(Math.Round(degrees * 3600, 2))
+        Dim parts() As Decimal = {Decimal.Truncate(sec / 3600), Decimal.Truncate((sec Mod 3600) / 60), sec Mod 60}
+        Dim nuds() As NumericUpDown = {nudDeg, nudMin, nudSec}
+        For i As Integer = 0 To 2
+            nuds(i).Value = Math.Min(nuds(i).Maximum, Math.Max(nuds(i).Minimum, parts(i)))
+        Next
+    End Sub
+
+    Private Function get_Degrees(ByVal nudDeg As NumericUpDown, ByVal nudMin As NumericUpDown, ByVal nudSec As NumericUpDown) As Double
+        Return CDbl(nudDeg.Value + nudMin.Value / 60 + nudSec.Value / 3600)
+    End Function
+
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If (d_frmPath = "") Or (fName = "") Then
+            MsgBox("請先點選欲儲存景點的路徑與類別")
+            Return
+        End If
+        Dim spotName As String = txt_Building.Text.Trim(), picName As String = txt_PhotoName.Text.Trim()
+        Dim longi As Double = get_Degrees(nud_1, nud_2, nud_3), lati As Double = get_Degrees(nud_4, nud_5, nud_6)
+        If Not myPhClass.checkPhoto(picName, spotName, txt_ClassName.Text.Trim(), cbo_AreaCode.Text, txt_Tel.Text.Trim(), _
+                                    cbo_County.Text, cbo_City.Text, txt_Address.Text.Trim(), rct_Info.Text, longi.ToString(), lati.ToString()) Then
+            Return
+        End If
+
+        Dim spot As New cls_MySpot.panSpot
+        spot.Initialize()
+        spot.nBuilding = ccSpot.toField(spotName, spot.nBuilding.Length)
+        spot.nPhoto = ccSpot.toField(picName, spot.nPhoto.Length)
+        spot.nClass = ccSpot.toField(txt_ClassName.Text.Trim(), spot.nClass.Length)
+        spot.nAreaCode = ccSpot.toField(cbo_AreaCode.Text, spot.nAreaCode.Length)
+        spot.nTel = ccSpot.toField(txt_Tel.Text.Trim(), spot.nTel.Length)
+        spot.nCounty = ccSpot.toField(cbo_County.Text, spot.nCounty.Length)
+        spot.nCity = ccSpot.toField(cbo_City.Text, spot.nCity.Length)
+        spot.nAddress = ccSpot.toField(txt_Address.Text.Trim(), spot.nAddress.Length)
+        spot.nInfo = ccSpot.toField(rct_Info.Text, spot.nInfo.Length)
+        spot.Longi = longi
+        spot.Lati = lati
+
+        Dim panFile As String = d_frmPath & "\" & fName & ".pan"
+        Dim loc As Integer = ccSpot.getBldgLoc(panFile, spotName)
+        If loc > 0 Then
+            If MsgBox("<" & spotName & ">已存在，是否要覆寫原景點資料?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return
+            ccSpot.modify(loc, panFile, spot, True)
+        Else
+            ccSpot.Add(panFile, spot, True)
+        End If
+
+        ' 從其他資料夾選取的圖檔複製到景點檔所在的資料夾
+        Dim srcPhoto As String = pcb_BrwsPic.ImageLocation, desPhoto As String = d_frmPath & "\" & picName
+        If picName <> "" AndAlso File.Exists(srcPhoto) AndAlso Path.GetFileName(srcPhoto) = picName AndAlso Not File.Exists(desPhoto) Then
+            File.Copy(srcPhoto, desPhoto)
+        End If
+        upd_spotName(panFile)
+        MsgBox("<" & spotName & ">景點資料已儲存成功!")
+    End Sub
+
+    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
+        If myPhClass.ifAnyValue(txt_Building.Text.Trim(), cbo_AreaCode.SelectedIndex, txt_Tel.Text.Trim(), cbo_County.SelectedIndex, _
+                                cbo_City.SelectedIndex, txt_Address.Text.Trim()) Then
+            If MsgBox("是否確定要清除<分類名稱>以外的資料?", MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Return
+        End If
+        clr_Panel()
+    End Sub
+
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        del_Spots(New String() {txt_Building.Text.Trim()})
+    End Sub
+
+    Private Sub btnDelName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelName.Click
+        Dim names(lsb_spotName.SelectedItems.Count - 1) As String
+        lsb_spotName.SelectedItems.CopyTo(names, 0)
+        del_Spots(names)
+    End Sub
+
+    ''' <summary>
+    ''' Removes the named spots from the selected class file after asking.
+    ''' </summary>
+    Private Sub del_Spots(ByVal names() As String)
+        Dim panFile As String = d_frmPath & "\" & fName & ".pan"
+        If (d_frmPath = "") Or (fName = "") Then
+            MsgBox("請先點選欲刪除景點的路徑與類別")
+            Return
+        End If
+        If names.Length = 0 OrElse names(0) = "" Then
+            MsgBox("未選取要刪除的景點資料!")
+            Return
+        End If
+        If MsgBox("是否刪除以下景點資料?" & vbCrLf & String.Join(vbCrLf, names), MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Return
+        For Each spotName As String In names
+            Dim loc As Integer = ccSpot.getBldgLoc(panFile, spotName)
+            If loc > 0 Then ccSpot.delete(loc, panFile)
+        Next
+        upd_spotName(panFile)
+    End Sub
+
+    Private Sub cbo_County_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_County.SelectedIndexChanged
+        cbo_City.Items.Clear()
+        cbo_City.Items.Add("------")
+        If cityList.ContainsKey(cbo_County.Text) Then cbo_City.Items.AddRange(cityList(cbo_County.Text))
+        cbo_City.SelectedIndex = 0
+    End Sub
+#End Region
+
+#Region "類別"
+    Private Sub btnAddClass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddClass.Click
+        If d_frmPath = "" Then
+            MsgBox("請先點選欲新增類別的路徑")
+            Return
+        End If
+        Dim newClass As String = InputBox("請輸入新的類別名稱", "新增類別").Trim()
+        If newClass = "" Then Return
+        If File.Exists(d_frmPath & "\" & newClass & ".pan") Then
+            MsgBox("<" & newClass & ">類別已存在!")
+            Return
+        End If
+        File.Create(d_frmPath & "\" & newClass & ".pan").Dispose()
+        ShowClasses()
+    End Sub
+
+    Private Sub btnDelClass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelClass.Click
+        Dim selClasses As ListBox.SelectedObjectCollection = lsb_spotClass.SelectedItems
+        If selClasses.Count = 0 Then
+            MsgBox("未選取要刪除的類別!")
+            Return
+        End If
+        Dim names(selClasses.Count - 1) As String
+        selClasses.CopyTo(names, 0)
+        If MsgBox("是否刪除以下類別?(圖檔不會刪除)" & vbNewLine & String.Join(vbNewLine, names), MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Return
+        For Each panName As String In names
+            File.Delete(d_frmPath & "\" & panName)
+        Next
+        fName = ""
+        ShowClasses()
+    End Sub
+
+    Private Sub btnClassIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClassIn.Click
+        If d_frmPath = "" Then
+            MsgBox("請先點選欲匯入類別的目的路徑")
+            Return
+        End If
+        ofDialog.Filter = "景點檔 (*.pan)|*.pan"
+        ofDialog.Title = "請選擇您要匯入的類別"
+        ofDialog.Multiselect = True
+        If ofDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+
+        Dim names() As String = Array.ConvertAll(ofDialog.FileNames, Function(f) Path.GetFileName(f))
+        Dim chk_toPath As String = ""
+        For Each panName As String In names
+            If File.Exists(d_frmPath & "\" & panName) Then chk_toPath = chk_toPath & vbNewLine & panName
+        Next
+        msgResult = MsgBoxResult.Yes
+        If chk_toPath <> "" Then
+            msgResult = MsgBox("是否一次匯入全部選取的類別?" & vbNewLine & "以下類別已存在(已存在的類別將被覆蓋)：" & chk_toPath, MsgBoxStyle.YesNoCancel)
+            If msgResult = MsgBoxResult.Cancel Then Return
+        End If
+        For i As Integer = 0 To names.Length - 1
+            toPath = d_frmPath & "\" & names(i)
+            If msgResult = MsgBoxResult.No AndAlso File.Exists(toPath) AndAlso _
+                MsgBox("<" + names(i) + ">已存在，是否要覆寫原檔案?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Continue For
+            ' 來源與目的相同的檔案不複製
+            If New FileInfo(ofDialog.FileNames(i)).FullName <> New FileInfo(toPath).FullName Then File.Copy(ofDialog.FileNames(i), toPath, True)
+        Next
+        cpy_Pictures(Path.GetDirectoryName(ofDialog.FileNames(0)), names, d_frmPath)
+        ShowClasses()
+        MsgBox("類別已匯入成功!")
+    End Sub
+#End Region
 
 End Class

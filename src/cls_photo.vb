@@ -1415,7 +1415,29 @@ Public Class cls_photo
     Public Function checkPhoto(chPhoto As String, chBuilding As String, chClass As String, chAreaCode As String, chTel As String, _
                                chCounty As String, chCity As String, chAddress As String, chInfo As String, _
                                chLongitude As String, chLatitude As String) As Boolean
-        Dim isOK As Boolean
+        ' 各欄位不可超過景點檔的欄位長度(Big5)，電話只能是數字，景點名稱不可空白
+        Dim spot As New cls_MySpot.panSpot
+        spot.Initialize()
+        Dim values() As String = {chBuilding, chPhoto, chClass, chAreaCode, chTel, chCounty, chCity, chAddress, chInfo}
+        Dim sizes() As Integer = {spot.nBuilding.Length, spot.nPhoto.Length, spot.nClass.Length, spot.nAreaCode.Length, spot.nTel.Length, _
+                                  spot.nCounty.Length, spot.nCity.Length, spot.nAddress.Length, spot.nInfo.Length}
+        Dim fields() As String = {"景點名稱", "圖檔名稱", "分類名稱", "區碼", "電話", "縣市", "鄉鎮市區", "地址", "資訊內容"}
+        Dim isOK As Boolean = True
+
+        If chBuilding.Trim() = "" Then
+            MsgBox("請輸入<景點名稱>!")
+            Return False
+        End If
+        If IsNum(chTel) = False Then
+            MsgBox("<電話>只能輸入數字!")
+            Return False
+        End If
+        For i As Integer = 0 To values.Length - 1
+            If cntString(values(i)) > sizes(i) Then
+                MsgBox("<" & fields(i) & ">的長度不可超過" & sizes(i) & "個字元(中文字為2個字元)!")
+                Return False
+            End If
+        Next
         Return isOK
     End Function
 

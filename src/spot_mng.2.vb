@@ -613,29 +613,34 @@ Partial Public Class Spot_Mng
         ' Everything except the category name is cleared to start a new spot.
         msgResult = MsgBox("是否確定要清除<分類名稱>以外的資料，以建立新的景點?", MsgBoxStyle.OkCancel)
         If msgResult = MsgBoxResult.Ok Then
-
-            Me.txt_Building.Text = ""
-            Me.txt_PhotoName.Text = ""
-            ' Resets the preview only when an image location has been set.
-            If Not Me.pcb_BrwsPic.ImageLocation Is Nothing Then
-                Me.pcb_BrwsPic.ImageLocation = ""
-            End If
-            ' Index 0 requires each combo box to hold at least one item, or setting it throws.
-            Me.cbo_City.SelectedIndex = 0
-            Me.cbo_County.SelectedIndex = 0
-            Me.txt_Address.Text = ""
-            Me.cbo_AreaCode.SelectedIndex = 0
-            Me.txt_Tel.Text = ""
-            Me.rct_Info.Text = ""
-            Me.nud_1.Text = ""
-            Me.nud_2.Text = ""
-            Me.nud_3.Text = ""
-            Me.nud_4.Text = ""
-            Me.nud_5.Text = ""
-            Me.nud_6.Text = ""
-
+            clr_Panel()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Empties the spot panel but the class name (我要新增, 清除).
+    ''' </summary>
+    Private Sub clr_Panel()
+        Me.txt_Building.Text = ""
+        Me.txt_PhotoName.Text = ""
+        ' Resets the preview only when an image location has been set.
+        If Not Me.pcb_BrwsPic.ImageLocation Is Nothing Then
+            Me.pcb_BrwsPic.ImageLocation = ""
+        End If
+        ' Index 0 requires each combo box to hold at least one item, or setting it throws.
+        Me.cbo_City.SelectedIndex = 0
+        Me.cbo_County.SelectedIndex = 0
+        Me.txt_Address.Text = ""
+        Me.cbo_AreaCode.SelectedIndex = 0
+        Me.txt_Tel.Text = ""
+        Me.rct_Info.Text = ""
+        Me.nud_1.Text = ""
+        Me.nud_2.Text = ""
+        Me.nud_3.Text = ""
+        Me.nud_4.Text = ""
+        Me.nud_5.Text = ""
+        Me.nud_6.Text = ""
     End Sub
 
 End Class

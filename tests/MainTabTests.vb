@@ -5,12 +5,7 @@ Public Class MainTabTests
     Private folder As String = NewFolder()
 
     Private Sub AddClass(ByVal className As String, ParamArray spots() As String)
-        Dim file As String = Path.Combine(folder, className & ".pan")
-        System.IO.File.Create(file).Dispose()
-        For Each spot As String In spots
-            Dim fields() As String = spot.Split("|"c)
-            ccSpot.Add(file, NewSpot(ccSpot, fields(0), fields(1), className), True)
-        Next
+        TestData.AddClass(folder, className, spots)
     End Sub
 
     <Fact>

@@ -17,6 +17,17 @@ Public Module TestData
         Return spot
     End Function
 
+    ' A class file in folder with spots given as "name|picture".
+    Public Sub AddClass(ByVal folder As String, ByVal className As String, ByVal ParamArray spots() As String)
+        Dim ccSpot As New cls_MySpot
+        Dim file As String = Path.Combine(folder, className & ".pan")
+        System.IO.File.Create(file).Dispose()
+        For Each spot As String In spots
+            Dim fields() As String = spot.Split("|"c)
+            ccSpot.Add(file, NewSpot(ccSpot, fields(0), fields(1), className), True)
+        Next
+    End Sub
+
     ' The photo name as btnNameOut decodes it.
     Public Function PhotoOf(ByVal ccSpot As cls_MySpot, ByVal details As Object) As String
         Return System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(details.nPhoto), Byte())).Trim()

@@ -28,7 +28,8 @@ Public Module Ui
         trv.SelectedNode = trv.Nodes.Add(folder)
     End Sub
 
-    Public Function Items(ByVal lsb As ListBox) As String()
-        Return lsb.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
+    Public Function Items(ByVal lst As ListControl) As String()
+        Dim list As IEnumerable = CallByName(lst, "Items", CallType.Get)
+        Return list.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
     End Function
 End Module
