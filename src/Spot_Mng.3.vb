@@ -224,7 +224,7 @@ Partial Public Class Spot_Mng
             ProgressBar1.Visible = True
 
             '引動非同步作業
-            BGWorker_R2_deComprs.RunWorkerAsync(fPath)
+            BackgroundWorker1.RunWorkerAsync(fPath)
 
         Catch ex As Exception
             btn_deComprs.Enabled = True : btn_FindFile.Enabled = True : btn_SendToSD.Enabled = True
@@ -284,7 +284,7 @@ Partial Public Class Spot_Mng
                         ProgressBar1.Visible = True
 
                         ' 引動非同步作業
-                        BGWorker_R2_SendToSD.RunWorkerAsync(DesPath)
+                        BackgroundWorker2.RunWorkerAsync(DesPath)
                     End If
 
                 Else
@@ -349,7 +349,7 @@ Partial Public Class Spot_Mng
     End Function
 
 
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim fileName As String = ""
         Dim exePath As String = ""
@@ -435,7 +435,7 @@ Partial Public Class Spot_Mng
 
     End Sub
 
-    Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
 
         Select Case e.ProgressPercentage
 
@@ -461,7 +461,7 @@ Partial Public Class Spot_Mng
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, _
-        ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         Dim intDeComprs As Integer = 0
         Dim exeName As String = ""
@@ -509,7 +509,7 @@ Partial Public Class Spot_Mng
     End Sub
 
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
 
         Dim DesPath As String = ""
         Dim srcPath As String = ""
@@ -585,7 +585,7 @@ Partial Public Class Spot_Mng
                     ' The target folder on the card is the selected drive path plus the folder
                     ' name without ".exe".
                     pAPPPath = e.Argument + "\" + dirName.Replace(".exe", "")
-                    ' "Cancel" and "Order" from chk_ToSD become counts -1 and -2 in the result.
+                    ' "Cancel" and "Older" from chk_ToSD become counts -1 and -2 in the result.
                     ' shw_SDMsg shows these as a cancelled transfer and as an older version.
                     resStrToSD = myPhClass.chk_ToSD(pSDappVerDir, dirName, e.Argument)
 
@@ -596,7 +596,7 @@ Partial Public Class Spot_Mng
                         Exit For
                     End If
 
-                    If resStrToSD = "Order" Then
+                    If resStrToSD = "Older" Then
                         resInfo = e.Argument.ToString & "/-2"
                         Exit For
                     End If
@@ -709,7 +709,7 @@ Partial Public Class Spot_Mng
         Return True
     End Function
 
-    Private Sub BackgroundWorker2_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+    Private Sub BackgroundWorker2_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker2.ProgressChanged
 
         Select Case e.ProgressPercentage
 
@@ -732,7 +732,7 @@ Partial Public Class Spot_Mng
 
     End Sub
 
-    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
 
         Dim intDeComprs As Integer = 0
         Dim dirSDPath As String = ""
@@ -748,9 +748,9 @@ Partial Public Class Spot_Mng
             ProgressBar1.Visible = False
         Else
             ' 將文件案數目在Panel的Label之中
-            strArr = e.Result.split("/")
-            ' The SD path comes before "/" and the count after it. Paths use "\", so the split
-            ' yields two parts.
+            strArr = New String() {e.Result.Substring(0, e.Result.LastIndexOf("/")), e.Result.Substring(e.Result.LastIndexOf("/") + 1)}
+            ' The SD path comes before the last "/" and the count after it; the path may hold "/"
+            ' itself (/media/sd).
             dirSDPath = strArr(0)
             intDeComprs = Convert.ToInt32(strArr(1))
             shw_SDMsg(dirSDPath, intDeComprs)
@@ -764,3 +764,16 @@ Partial Public Class Spot_Mng
     End Sub
 
 End Class
+
+''' <summary>
+''' MsgBox for the whole program: a box asked for by a worker (解壓縮, 傳送至SD卡) is shown on the
+''' window's thread, as Windows Forms under Mono shows no box from another thread.
+''' </summary>
+Public Module mod_MsgBox
+    Public Function MsgBox(ByVal Prompt As Object, Optional ByVal Buttons As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional ByVal Title As Object = Nothing) As MsgBoxResult
+        If Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).InvokeRequired Then
+            Return Application.OpenForms(0).Invoke(New Func(Of MsgBoxResult)(Function() Interaction.MsgBox(Prompt, Buttons, Title)))
+        End If
+        Return Interaction.MsgBox(Prompt, Buttons, Title)
+    End Function
+End Module
