@@ -1,7 +1,8 @@
 Imports MySpot
 
 ' Answers the boxes that an action opens (MsgBox, InputBox) from a timer that ticks inside their
-' modal loop: a DialogResult is the button pressed, a String is typed into the box and confirmed.
+' modal loop: a DialogResult is the button pressed, a String is typed into the box (or a file
+' dialog's name) and confirmed.
 ' With no answer left, a box gets OK.
 Public Class Answers
     Implements IDisposable
@@ -24,8 +25,7 @@ Public Class Answers
             If TypeOf box Is Spot_Mng OrElse Not box.Visible OrElse Not answered.Add(box) Then Continue For
             Dim answer As Object = If(queue.Count > 0, queue.Dequeue(), DialogResult.OK)
             If TypeOf answer Is String Then
-                Dim input As TextBox = AllControls(box).OfType(Of TextBox)().First()
-                input.Text = answer
+                AllControls(box).First(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = answer
                 Ui.Click(AllControls(box).OfType(Of Button)().First(Function(b) b Is box.AcceptButton OrElse b.DialogResult = DialogResult.OK))
             Else
                 box.DialogResult = answer

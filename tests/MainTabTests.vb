@@ -74,3 +74,64 @@ Public Class MainTabTests
         End Using
     End Sub
 End Class
+
+Public Class ExportImportTests
+    Private ccSpot As New cls_MySpot
+    Private folder As String = NewFolder()
+    Private target As String = NewFolder()
+
+    Public Sub New()
+        AddClass(folder, "美食", "A|a.jpg", "B|b.jpg")
+        AddClass(folder, "旅行", "T|t.jpg")
+        For Each pic As String In {"a.jpg", "t.jpg", "unused.jpg"}
+            System.IO.File.WriteAllText(Path.Combine(folder, pic), "source")
+        Next
+        System.IO.File.WriteAllText(Path.Combine(target, "t.jpg"), "target's")
+    End Sub
+
+    <Fact>
+    Public Sub ClassExportCarriesTheClassesAndTheirPictures()
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, folder)
+            Click(f.btn_SelAllClass)
+            Using New Answers(Path.Combine(target, f.lsb_spotClass.SelectedItems(0)))
+                Click(f.btnClassOut)
+            End Using
+        End Using
+        Assert.Equal(New String() {"A", "B"}, ccSpot.getSpots(Path.Combine(target, "美食.pan")))
+        Assert.Equal(New String() {"T"}, ccSpot.getSpots(Path.Combine(target, "旅行.pan")))
+        Assert.Equal("source", System.IO.File.ReadAllText(Path.Combine(target, "a.jpg")))
+        Assert.Equal("target's", System.IO.File.ReadAllText(Path.Combine(target, "t.jpg")))
+        Assert.False(System.IO.File.Exists(Path.Combine(target, "b.jpg")))
+        Assert.False(System.IO.File.Exists(Path.Combine(target, "unused.jpg")))
+    End Sub
+
+    <Fact>
+    Public Sub SpotExportToAnotherClassFileCarriesTheSpotAndItsPicture()
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, folder)
+            f.lsb_spotClass.SelectedItem = "美食.pan"
+            f.lsb_spotName.SelectedItem = "A"
+            Using New Answers(Path.Combine(target, "收藏.pan"))
+                Click(f.btnNameOut)
+            End Using
+        End Using
+        Dim exported As String = Path.Combine(target, "收藏.pan")
+        Assert.Equal(New String() {"A"}, ccSpot.getSpots(exported))
+        Assert.Equal("收藏", ccSpot.toText(ccSpot.getSpotDetails(exported, "A").nClass))
+        Assert.Equal("source", System.IO.File.ReadAllText(Path.Combine(target, "a.jpg")))
+    End Sub
+
+    <Fact>
+    Public Sub ClassImportCopiesTheClassAndItsPictures()
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, target)
+            Using New Answers(Path.Combine(folder, "美食.pan"))
+                Click(f.btnClassIn)
+            End Using
+            Assert.Equal(New String() {"美食.pan"}, Items(f.lsb_spotClass))
+        End Using
+        Assert.Equal(New String() {"A", "B"}, ccSpot.getSpots(Path.Combine(target, "美食.pan")))
+        Assert.Equal("source", System.IO.File.ReadAllText(Path.Combine(target, "a.jpg")))
+    End Sub
+End Class
