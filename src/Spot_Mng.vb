@@ -77,7 +77,7 @@ Partial Public Class Spot_Mng
 
     Private Sub lsb_spotClass_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsb_spotClass.SelectedIndexChanged
         If lsb_spotClass.SelectedItem Is Nothing Then Exit Sub
-        fName = lsb_spotClass.SelectedItem.ToString().Replace(".pan", "")
+        fName = Path.GetFileNameWithoutExtension(lsb_spotClass.SelectedItem.ToString())
         txt_ClassName.Text = fName
         upd_spotName(d_frmPath & "\" & lsb_spotClass.SelectedItem)
     End Sub
@@ -262,7 +262,7 @@ Partial Public Class Spot_Mng
                         ' example, "D:\data\photoFile" gives "photoFile", which is appended to the
                         ' selected tree node's path.
                         enterPath = fromPath.Substring(indSlash + 1)
-                        toPath = (trv_FileMng.SelectedNode.FullPath & "\" & enterPath).Replace("\\", "\")
+                        toPath = (trv_FileMng.SelectedNode.FullPath.Replace("/\", "/") & "\" & enterPath).Replace("\\", "\")
                         If fromPath = "" Or toPath = "" Then
                             MsgBox("請正確選取匯入目錄的來源路徑及目的路徑!")
                             Exit Sub
@@ -336,7 +336,7 @@ Partial Public Class Spot_Mng
                     MsgBox("請正確選取匯出目錄的來源檔及目的路徑!")
                     Exit Sub
                 Else
-                    fromPath = trv_FileMng.SelectedNode.FullPath.Replace("\\", "\")
+                    fromPath = trv_FileMng.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/")
                     indSlash = fromPath.LastIndexOf("\")
                     enterPath = fromPath.Substring(indSlash + 1)
                     ' For example, the node "E:\photoFile" and the chosen folder "C:\backup" give

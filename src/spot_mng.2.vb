@@ -228,7 +228,7 @@ Partial Public Class Spot_Mng
                     MsgBox("選取的檔案已刪除成功!")
                 End If
                 ' Reloads the file list for the selected tree node, so a node must be selected.
-                ShowPics(trv_FrmPicMng.SelectedNode.FullPath)
+                ShowPics(trv_FrmPicMng.SelectedNode.FullPath.Replace("/\", "/"))
             End If
         End If
     End Sub

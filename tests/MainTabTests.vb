@@ -63,6 +63,40 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
+    Public Sub ASelectedPictureIsPreviewed()
+        AddClass("美食", "A|used.jpg")
+        WritePicture(Path.Combine(folder, "used.jpg"))
+        WritePicture(Path.Combine(folder, "free.jpg"))
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, folder)
+            f.lsb_spotClass.SelectedItem = "美食.pan"
+            f.lsb_spotName.SelectedItem = "A"
+            Assert.Equal(New System.Drawing.Size(2, 2), Shown(f.pcb_BrwsPic))
+
+            f.tbc_EditSpot.SelectedTab = f.tbc_UnusedPic
+            f.lbl_chkPath.Text = folder
+            Click(f.btnCheck)
+            f.lsb_UnusedPics.SelectedItem = "*free.jpg"
+            Assert.Equal(New System.Drawing.Size(2, 2), Shown(f.pcb_ViewPic))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DirInCopiesThePickedFolderUnderItsOwnName()
+        Dim picked As String = Path.Combine(NewFolder(), "photoFile")
+        Directory.CreateDirectory(picked)
+        System.IO.File.WriteAllText(Path.Combine(picked, "a.jpg"), "jpg")
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, folder)
+            f.fldrBrwsDialog.SelectedPath = picked
+            Using New Answers()
+                Click(f.btnDirIn)
+            End Using
+        End Using
+        Assert.True(System.IO.File.Exists(Path.Combine(folder, "photoFile", "a.jpg")))
+    End Sub
+
+    <Fact>
     Public Sub UpdSpotNameListsTheFileItIsGiven()
         AddClass("美食", "A|a.jpg")
         AddClass("旅行", "T|t.jpg")

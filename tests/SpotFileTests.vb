@@ -28,6 +28,22 @@ Public Module TestData
         Next
     End Sub
 
+    ' A 2 x 2 picture (a bitmap, whatever its name ends in).
+    Public Sub WritePicture(ByVal file As String)
+        Using bmp As New System.Drawing.Bitmap(2, 2)
+            bmp.Save(file, System.Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+    End Sub
+
+    ' Waits for a PictureBox to load its ImageLocation; the size of what it shows.
+    Public Function Shown(ByVal pcb As PictureBox) As System.Drawing.Size
+        Dim until As DateTime = DateTime.Now.AddSeconds(10)
+        Do While (pcb.Image Is Nothing OrElse pcb.Image Is pcb.InitialImage) AndAlso DateTime.Now < until
+            Application.DoEvents()
+        Loop
+        Return If(pcb.Image Is Nothing, System.Drawing.Size.Empty, pcb.Image.Size)
+    End Function
+
     ' The photo name as btnNameOut decodes it.
     Public Function PhotoOf(ByVal ccSpot As cls_MySpot, ByVal details As Object) As String
         Return System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(details.nPhoto), Byte())).Trim()

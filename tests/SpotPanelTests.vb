@@ -54,6 +54,18 @@ Public Class SpotPanelTests
     End Sub
 
     <Fact>
+    Public Sub BrowsingAPictureGivesItsFileName()
+        Dim other As String = NewFolder()
+        WritePicture(Path.Combine(other, "店.bmp"))
+        Using f As Spot_Mng = OpenClass()
+            Using New Answers(Path.Combine(other, "店.bmp"))
+                Click(f.btnBrwsPic)
+            End Using
+            Assert.Equal("店.bmp", f.txt_PhotoName.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavingAnExistingSpotAgainRewritesItsOneRecord()
         Using f As Spot_Mng = OpenClass()
             FillPanel(f, "舊")

@@ -17,7 +17,7 @@ Public Module Ui
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctrl, New Object() {EventArgs.Empty})
     End Sub
 
-    ' Shows the tree's tab, then selects the folder as a node of its own, as FullPath gives it.
+    ' Shows the tree's tab, then expands the tree down to the folder and selects it, as a user does.
     Public Sub SelectFolder(ByVal trv As TreeView, ByVal folder As String)
         Dim page As Control = trv
         Do Until TypeOf page Is TabPage
@@ -25,7 +25,12 @@ Public Module Ui
         Loop
         CType(page.Parent, TabControl).SelectedTab = page
         Application.DoEvents()
-        trv.SelectedNode = trv.Nodes.Add(folder)
+        Dim node As TreeNode = trv.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = Path.GetPathRoot(folder))
+        For Each part As String In folder.Substring(node.Text.Length).Split(Path.DirectorySeparatorChar)
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = part)
+        Next
+        trv.SelectedNode = node
     End Sub
 
     Public Function Items(ByVal lst As ListControl) As String()
