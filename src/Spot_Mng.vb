@@ -627,11 +627,14 @@ Partial Public Class Spot_Mng
         Dim nuds() As NumericUpDown = {nudDeg, nudMin, nudSec}
         For i As Integer = 0 To 2
             nuds(i).Value = Math.Min(nuds(i).Maximum, Math.Max(nuds(i).Minimum, parts(i)))
+            ' The Text too: a box that clr_Panel emptied keeps its Value, and setting the same Value shows nothing.
+            nuds(i).Text = nuds(i).Value.ToString("F" & nuds(i).DecimalPlaces)
         Next
     End Sub
 
     Private Function get_Degrees(ByVal nudDeg As NumericUpDown, ByVal nudMin As NumericUpDown, ByVal nudSec As NumericUpDown) As Double
-        Return CDbl(nudDeg.Value + nudMin.Value / 60 + nudSec.Value / 3600)
+        ' What the boxes show: Value need not hold the digits just typed yet.
+        Return Val(nudDeg.Text) + Val(nudMin.Text) / 60 + Val(nudSec.Text) / 3600
     End Function
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -456,9 +456,9 @@ Partial Public Class Spot_Mng
     End Sub
 
     Private Sub nud_2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_2.TextChanged
-        ' Reads Value rather than Text. One digit jumps only for 0, and two digits jump for 10 to
-        ' 59, e.g. "5" stays, "53" jumps to nud_3, and "75" stays.
-        Dim nud2_num As Integer = Convert.ToInt32(Me.nud_2.Value)
+        ' Reads Text, as Value need not hold the digit just typed yet. One digit jumps only for 0,
+        ' and two digits jump for 10 to 59, e.g. "5" stays, "53" jumps to nud_3, and "75" stays.
+        Dim nud2_num As Integer = Convert.ToInt32(Val(Me.nud_2.Text))
         Dim nud2_strTxt As String = nud2_num.ToString
         Select Case nud2_strTxt.Length
             Case 1
@@ -476,7 +476,7 @@ Partial Public Class Spot_Mng
     Private Sub nud_5_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_5.TextChanged
         ' Same rule as nud_2: one digit jumps only for 0, and two digits jump for 10 to 59, moving
         ' focus to nud_6.
-        Dim nud5_num As Integer = Convert.ToInt32(Me.nud_5.Value)
+        Dim nud5_num As Integer = Convert.ToInt32(Val(Me.nud_5.Text))
         Dim nud5_strTxt As String = nud5_num.ToString
         Select Case nud5_strTxt.Length
             Case 1

@@ -53,6 +53,50 @@ Public Class SpotPanelTests
         End Using
     End Sub
 
+    ' Types into a box as a user does, a key at a time; each key moves the focus as the box's handler says.
+    Private Sub Type(ByVal box As NumericUpDown, ByVal keys As String)
+        box.Focus()
+        Application.DoEvents()
+        Dim edit As TextBox = box.Controls.OfType(Of TextBox)().First()
+        For i As Integer = 1 To keys.Length
+            edit.Text = keys.Substring(0, i)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TypedCoordinatesAreWhatIsSaved()
+        Using f As Spot_Mng = OpenClass()
+            f.txt_Building.Text = "鼎泰豐"
+            Type(f.nud_1, "121") : Type(f.nud_2, "3")
+            Assert.True(f.nud_2.ContainsFocus, "one digit but 0 stays")
+            Type(f.nud_3, "50") : Type(f.nud_4, "25") : Type(f.nud_5, "45")
+            Assert.True(f.nud_6.ContainsFocus, "two digits up to 59 move on")
+            Type(f.nud_5, "2") : Type(f.nud_6, "15.20")
+            Using New Answers()
+                Click(f.btnSave)
+            End Using
+            Dim spot As cls_MySpot.panSpot = ccSpot.getSpotDetails(panFile, "鼎泰豐")
+            Assert.Equal(121 + 3 / 60 + 50 / 3600, spot.Longi, 9)
+            Assert.Equal(25 + 2 / 60 + 15.2 / 3600, spot.Lati, 9)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASpotSelectedAfterClearShowsItsCoordinates()
+        Using f As Spot_Mng = OpenClass()
+            f.txt_Building.Text = "鼎泰豐"
+            Type(f.nud_1, "121") : Type(f.nud_2, "3") : Type(f.nud_3, "50") : Type(f.nud_4, "25") : Type(f.nud_5, "2") : Type(f.nud_6, "15.20")
+            Using New Answers(DialogResult.OK, DialogResult.OK)
+                Click(f.btnSave)
+                Click(f.btnClear)
+            End Using
+            f.lsb_spotName.SelectedItem = "鼎泰豐"
+            Assert.Equal(New String() {"121", "3", "50.00", "25", "2", "15.20"},
+                         New String() {f.nud_1.Text, f.nud_2.Text, f.nud_3.Text, f.nud_4.Text, f.nud_5.Text, f.nud_6.Text})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BrowsingAPictureGivesItsFileName()
         Dim other As String = NewFolder()
