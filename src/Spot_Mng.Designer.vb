@@ -939,6 +939,7 @@ Partial Class Spot_Mng
         Me.pcb_BrwsPic.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.pcb_BrwsPic.TabIndex = 47
         Me.pcb_BrwsPic.TabStop = False
+        Me.pcb_BrwsPic.WaitOnLoad = True
         '
         'Panel4
         '

@@ -389,7 +389,12 @@ Partial Public Class Spot_Mng
                 ' path stays in ImageLocation.
                 fullPicName = (fullPicPath.Substring(indSlash + 1))
                 If File.Exists(fullPicPath) Then
-                    Me.pcb_BrwsPic.ImageLocation = fullPicPath
+                    Try
+                        Me.pcb_BrwsPic.ImageLocation = fullPicPath
+                    Catch ex As Exception
+                        ' The box loads at once (WaitOnLoad): a file that is no picture shows the error image.
+                        Me.pcb_BrwsPic.Image = Me.pcb_BrwsPic.ErrorImage
+                    End Try
                     txt_PhotoName.Text = fullPicName
                 End If
             Else
@@ -430,7 +435,11 @@ Partial Public Class Spot_Mng
             ' dialog found it.
             picPath = (Me.d_frmPath & "\" & picName).Replace("\", Path.DirectorySeparatorChar)
             If File.Exists(picPath) Then
-                pcb_BrwsPic.ImageLocation = picPath
+                Try
+                    pcb_BrwsPic.ImageLocation = picPath
+                Catch ex As Exception
+                    pcb_BrwsPic.Image = pcb_BrwsPic.ErrorImage
+                End Try
             Else
                 If Not pcb_BrwsPic.Image Is Nothing Then
                     pcb_BrwsPic.Image.Dispose()

@@ -64,12 +64,15 @@ Public Class MainTabTests
 
     <Fact>
     Public Sub ASelectedPictureIsPreviewed()
-        AddClass("美食", "A|used.jpg")
+        AddClass("美食", "A|used.jpg", "B|bad.jpg")
         WritePicture(Path.Combine(folder, "used.jpg"))
         WritePicture(Path.Combine(folder, "free.jpg"))
+        System.IO.File.WriteAllText(Path.Combine(folder, "bad.jpg"), "no picture")
         Using f As Spot_Mng = OpenForm()
             SelectFolder(f.trv_FileMng, folder)
             f.lsb_spotClass.SelectedItem = "美食.pan"
+            f.lsb_spotName.SelectedItem = "B"
+            Assert.Same(f.pcb_BrwsPic.ErrorImage, f.pcb_BrwsPic.Image)
             f.lsb_spotName.SelectedItem = "A"
             Assert.Equal(New System.Drawing.Size(2, 2), Shown(f.pcb_BrwsPic))
 

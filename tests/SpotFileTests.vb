@@ -28,9 +28,9 @@ Public Module TestData
         Next
     End Sub
 
-    ' A 2 x 2 picture (a bitmap, whatever its name ends in).
-    Public Sub WritePicture(ByVal file As String)
-        Using bmp As New System.Drawing.Bitmap(2, 2)
+    ' A 2 x 2 picture, or side x side (a bitmap, whatever its name ends in).
+    Public Sub WritePicture(ByVal file As String, Optional ByVal side As Integer = 2)
+        Using bmp As New System.Drawing.Bitmap(side, side)
             bmp.Save(file, System.Drawing.Imaging.ImageFormat.Bmp)
         End Using
     End Sub

@@ -30,7 +30,7 @@ Public Class SpotPanelTests
     <Fact>
     Public Sub ASavedSpotComesBackInThePanelWithItsPicture()
         Dim other As String = NewFolder()
-        System.IO.File.WriteAllText(Path.Combine(other, "店.jpg"), "jpg")
+        WritePicture(Path.Combine(other, "店.jpg"))
         Using f As Spot_Mng = OpenClass()
             FillPanel(f, "小籠包")
             f.pcb_BrwsPic.ImageLocation = Path.Combine(other, "店.jpg")
@@ -101,12 +101,34 @@ Public Class SpotPanelTests
     Public Sub BrowsingAPictureGivesItsFileName()
         Dim other As String = NewFolder()
         WritePicture(Path.Combine(other, "店.bmp"))
+        System.IO.File.WriteAllText(Path.Combine(other, "壞.jpg"), "no picture")
         Using f As Spot_Mng = OpenClass()
             Using New Answers(Path.Combine(other, "店.bmp"))
                 Click(f.btnBrwsPic)
             End Using
             Assert.Equal("店.bmp", f.txt_PhotoName.Text)
+            Using New Answers(Path.Combine(other, "壞.jpg"))
+                Click(f.btnBrwsPic)
+            End Using
+            Assert.Equal("壞.jpg", f.txt_PhotoName.Text)
+            Assert.Same(f.pcb_BrwsPic.ErrorImage, f.pcb_BrwsPic.Image)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllSpotsWithPicturesThenExportCarriesThemAll()
+        WritePicture(Path.Combine(folder, "p1.jpg"), 3000) : WritePicture(Path.Combine(folder, "p2.jpg"), 3000)
+        Dim target As String = NewFolder()
+        Using f As Spot_Mng = OpenClass("士林夜市|p1.jpg", "饒河夜市|p2.jpg")
+            Click(f.btn_SelAllName)
+            Assert.Equal(2, f.lsb_spotName.SelectedItems.Count)
+            Assert.Equal(New System.Drawing.Size(3000, 3000), f.pcb_BrwsPic.Image.Size)
+            Using New Answers(Path.Combine(target, "美食.pan"))
+                Click(f.btnNameOut)
+            End Using
+        End Using
+        Assert.Equal(New String() {"士林夜市", "饒河夜市"}, ccSpot.getSpots(Path.Combine(target, "美食.pan")))
+        Assert.True(System.IO.File.Exists(Path.Combine(target, "p1.jpg")) AndAlso System.IO.File.Exists(Path.Combine(target, "p2.jpg")))
     End Sub
 
     <Fact>
