@@ -159,20 +159,23 @@ Partial Public Class Spot_Mng
                     End If
 
                     ' 儲存景點的相關照片
-                    For i = 0 To msgIdx
-                        CrtPath = My.Computer.FileSystem.GetParentPath(srcFile)
-                        arrSpotDetails = ccSpot.getSpotDetails(xmlSpots, selText(i).Trim())
-                        ' The photo file name is stored as bytes and decoded as Big5, then trimmed
-                        ' before it is joined to both folders.
-                        fPhoto = System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(arrSpotDetails.nPhoto), Byte())).Trim()
-                        srcPhoto = d_frmPath & "\" & fPhoto
-                        desPath = CrtPath & "\" & fPhoto
-                        ' A photo already at the destination is kept, not overwritten. A missing
-                        ' source photo is skipped without a message.
-                        If My.Computer.FileSystem.FileExists(srcPhoto) And Not My.Computer.FileSystem.FileExists(desPath) Then
-                            My.Computer.FileSystem.CopyFile(srcPhoto, desPath)
-                        End If
-                    Next
+                    ' None are copied when the overwrite prompt was cancelled.
+                    If msg_Info = "" Or msgResult <> MsgBoxResult.Cancel Then
+                        For i = 0 To msgIdx
+                            CrtPath = My.Computer.FileSystem.GetParentPath(srcFile)
+                            arrSpotDetails = ccSpot.getSpotDetails(xmlSpots, selText(i).Trim())
+                            ' The photo file name is stored as bytes and decoded as Big5, then trimmed
+                            ' before it is joined to both folders.
+                            fPhoto = System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(arrSpotDetails.nPhoto), Byte())).Trim()
+                            srcPhoto = d_frmPath & "\" & fPhoto
+                            desPath = CrtPath & "\" & fPhoto
+                            ' A photo already at the destination is kept, not overwritten. A missing
+                            ' source photo is skipped without a message.
+                            If My.Computer.FileSystem.FileExists(srcPhoto) And Not My.Computer.FileSystem.FileExists(desPath) Then
+                                My.Computer.FileSystem.CopyFile(srcPhoto, desPath)
+                            End If
+                        Next
+                    End If
                 End If
 
                 ' The spot list is refreshed from the source file even when the save dialog was

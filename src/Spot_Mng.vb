@@ -133,10 +133,10 @@ Partial Public Class Spot_Mng
             sfDialog.FileName = selClasses.Item(0)  '將欲匯出的類別先以預設附加在目的路徑的檔名上
             Dim str_ovrfile As String
             If sfDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' The prefilled file name is stripped back off to get the target folder. For
-                ' example, "E:\photoFile\Food.pan" minus "Food.pan" gives "E:\photoFile\", and
-                ' every selected class is written there.
-                new_p = sfDialog.FileName.Replace(selClasses.Item(0), "")   '儲存在掌機卡的路徑
+                ' The target folder is the returned path up to its last separator, whatever file name
+                ' was typed. For example, "E:\photoFile\Food.pan" gives "E:\photoFile\", and every
+                ' selected class is written there.
+                new_p = sfDialog.FileName.Substring(0, sfDialog.FileName.LastIndexOfAny("\/".ToCharArray()) + 1)   '儲存在掌機卡的路徑
                 ' This first pass copies nothing. It only collects the names already present at
                 ' the destination, so the user is told about all clashes at once before anything
                 ' is written.
@@ -206,10 +206,12 @@ Partial Public Class Spot_Mng
                                 MsgBox("<" + selClasses.Item(i) + ">類別已匯出成功!")
                             End If
                         Next
+                    Else
+                        Exit Sub
                     End If
                 End If
-                ' This runs after every branch above, including Cancel, so the pictures of all
-                ' selected classes are always copied to the same folder.
+                ' This runs after every branch above but Cancel, so the pictures of all selected
+                ' classes are copied to the same folder.
                 For i = 0 To selClasses.Count - 1
                     allcps(i) = selClasses.Item(i).ToString
                 Next
@@ -293,10 +295,12 @@ Partial Public Class Spot_Mng
                 End If
             End If
         Catch ex As Exception
-            ' Only an exception whose message matches str_exMessage1 is reported. Any other
-            ' exception ends the handler with no message.
+            ' An exception whose message matches str_exMessage1 gets its own message; any other
+            ' is shown as it is.
             If ex.Message = str_exMessage1 Then
                 MsgBox("目標目錄在來源目錄底下，請重新選取目錄!")
+            Else
+                MsgBox(ex.Message)
             End If
         End Try
     End Sub
@@ -316,7 +320,7 @@ Partial Public Class Spot_Mng
                 Exit Sub
             End If
             Dim d As New DirectoryInfo(d_frmPath)
-            If d.Attributes <> FileAttributes.Directory Then '這表示來源根目錄是一個SD卡，抓下來的話不能包含系統目錄
+            If (d.Attributes And (FileAttributes.Hidden Or FileAttributes.System)) <> 0 Then '這表示來源根目錄是一個SD卡，抓下來的話不能包含系統目錄
                 MsgBox("請選取目錄，而非磁碟區，謝謝!")
                 Exit Sub
             End If
@@ -370,6 +374,8 @@ Partial Public Class Spot_Mng
         Catch ex As Exception
             If ex.Message = str_exMessage1 Then
                 MsgBox("目標目錄在來源目錄底下，請重新選取目錄!")
+            Else
+                MsgBox(ex.Message)
             End If
         End Try
     End Sub

@@ -455,8 +455,9 @@ Public Class cls_photo
                     verCodesFrm = get_VerCode(fromList)
                     verCodesDes = get_VerCode(destList)
 
-                    ' The package is refused when the card's copy is ahead in either version part.
-                    If (verCodesDes(0) > verCodesFrm(0)) Or (verCodesDes(1) > verCodesFrm(1)) Then    ' 來源檔較舊
+                    ' The package is refused when the card's copy is ahead in either version part,
+                    ' compared as numbers (10 is ahead of 9).
+                    If (Val(verCodesDes(0)) > Val(verCodesFrm(0))) Or (Val(verCodesDes(1)) > Val(verCodesFrm(1))) Then    ' 來源檔較舊
                         MsgBox("<" & exeName.Replace(".exe", "") & ">不是最新的版本!")
 
                         Return "Older" ' MPM.frm_MySpot.Mng_Spot接收到此回傳碼會關閉表單
@@ -522,7 +523,7 @@ Public Class cls_photo
                     verCodesFrm = get_VerCode(fromList)
                     verCodesDes = get_VerCode(destList)
 
-                    If (verCodesDes(0) > verCodesFrm(0)) Or (verCodesDes(1) > verCodesFrm(1)) Then    ' 來源檔較舊
+                    If (Val(verCodesDes(0)) > Val(verCodesFrm(0))) Or (Val(verCodesDes(1)) > Val(verCodesFrm(1))) Then    ' 來源檔較舊
                         MsgBox("<" & exeName.Replace(".exe", "") & ">不是最新的版本!")
 
                         Return "Older" ' MPM.frm_MySpot.Mng_Spot接收到此回傳碼會關閉表單
@@ -850,6 +851,7 @@ Public Class cls_photo
         FirstLine = NaviFilesReader.ReadLine().Split("/")
         If chk_strHeader(FirstLine) = False Then
             MsgBox("壓縮檔內含的檔案清單<標頭>已損壞，請下載正確的衛星導航更新版本!") '首行不正確時顯示訊息
+            NaviFilesReader.Dispose()
             Return -1
         End If
 
@@ -863,6 +865,7 @@ Public Class cls_photo
             ' 每行的版本號碼
             If chk_echFileInfo(fileName, echLine) = False Then
                 MsgBox("壓縮檔內含的檔案清單<內容>已損壞，請下載正確的衛星導航更新版本!") '其他行不正確時顯示訊息
+                NaviFilesReader.Dispose()
                 Return -1
             End If
 
@@ -874,6 +877,7 @@ Public Class cls_photo
         ' still overflow Int32 and throw here.
         If cnt <> Convert.ToInt32(FirstLine(3)) Then
             MsgBox("壓縮檔內含的總檔案數量不正確，請下載正確的衛星導航更新版本!")
+            NaviFilesReader.Dispose()
             Return -1
         End If
 
@@ -917,6 +921,7 @@ Public Class cls_photo
         FirstLine = NaviFilesReader.ReadLine().Split("/")
         If chk_strHeader(FirstLine) = False Then
             MsgBox("壓縮檔內含的檔案清單<標頭>已損壞，請下載正確的衛星導航更新版本!") '首行不正確時顯示訊息
+            NaviFilesReader.Dispose()
             Return -1
         End If
 
@@ -930,6 +935,7 @@ Public Class cls_photo
             ' 每行的版本號碼
             If chk_echFileInfo(fullPath, echLine) = False Then
                 MsgBox("壓縮檔內含的檔案清單<內容>已損壞，請下載正確的衛星導航更新版本!") '其他行不正確時顯示訊息
+                NaviFilesReader.Dispose()
                 Return -1
             End If
 
@@ -939,6 +945,7 @@ Public Class cls_photo
 
         If cnt <> Convert.ToInt32(FirstLine(3)) Then
             MsgBox("壓縮檔內含的總檔案數量不正確，請下載正確的衛星導航更新版本!")
+            NaviFilesReader.Dispose()
             Return -1
         End If
 
@@ -1054,9 +1061,9 @@ Public Class cls_photo
         ' 取得含有LightAVN字串的檔案
         lstDir = My.Computer.FileSystem.FindInFiles(achPath, "LightAVN", False, FileIO.SearchOption.SearchTopLevelOnly)
         ' FindInFiles matches file contents, not names, case-sensitively here and only in achPath
-        ' itself. lstDir(0) is taken as the AP file.
+        ' itself. lstDir(0), already a full path, is taken as the AP file.
         If lstDir.Count > 0 Then
-            destAP = achPath & "\" & lstDir(0)
+            destAP = lstDir(0)
         End If
 
         ' 取得NK.bin檔案

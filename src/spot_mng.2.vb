@@ -306,16 +306,18 @@ Partial Public Class Spot_Mng
         ' Each row is the font height plus 10 pixels of padding.
         lb.ItemHeight = CInt(myFont.GetHeight(g)) + 10
         For j = 0 To lb.Items.Count - 1
-            If lb.Items.Item(j).ToString().IndexOf("*") <> 0 Then
-                g.DrawString(lb.Items.Item(j).ToString(), myFont, New SolidBrush(Color.Red), 0, ItemHeight)
+            If lb.Items.Item(j).ToString().IndexOf("*") = 0 Then
+                g.DrawString(lb.Items.Item(j).ToString(), myFont, Brushes.Red, 0, ItemHeight)
                 ItemHeight += lb.ItemHeight
             End If
         Next
+        myFont.Dispose()
     End Sub
 
     Private Sub lsb_UnusedPics_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lsb_UnusedPics.SelectedIndexChanged
         Dim chkPath, showPicName As String
         chkPath = ""
+        If Me.lsb_UnusedPics.SelectedItem Is Nothing Then Exit Sub
         ' Removes the "*" marker to recover the real file name before building the preview path.
         showPicName = Me.lsb_UnusedPics.SelectedItem.ToString.Replace("*", "").Trim
         Dim filesRealname As String = ""

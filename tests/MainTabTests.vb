@@ -100,6 +100,22 @@ Public Class MainTabTests
     End Sub
 
     <Fact>
+    Public Sub DirOutCopiesTheSelectedFolderEvenIfReadOnly()
+        Dim target As String = NewFolder()
+        System.IO.File.WriteAllText(Path.Combine(folder, "a.jpg"), "jpg")
+        Dim dir As New DirectoryInfo(folder)
+        dir.Attributes = dir.Attributes Or FileAttributes.ReadOnly
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, folder)
+            f.fldrBrwsDialog.SelectedPath = target
+            Using New Answers()
+                Click(f.btnDirOut)
+            End Using
+        End Using
+        Assert.True(System.IO.File.Exists(Path.Combine(target, dir.Name, "a.jpg")))
+    End Sub
+
+    <Fact>
     Public Sub UpdSpotNameListsTheFileItIsGiven()
         AddClass("美食", "A|a.jpg")
         AddClass("旅行", "T|t.jpg")
@@ -141,6 +157,19 @@ Public Class ExportImportTests
         Assert.Equal("target's", System.IO.File.ReadAllText(Path.Combine(target, "t.jpg")))
         Assert.False(System.IO.File.Exists(Path.Combine(target, "b.jpg")))
         Assert.False(System.IO.File.Exists(Path.Combine(target, "unused.jpg")))
+    End Sub
+
+    <Fact>
+    Public Sub ClassExportUnderAnotherFileNameStillWritesEachClassByItsName()
+        Using f As Spot_Mng = OpenForm()
+            SelectFolder(f.trv_FileMng, folder)
+            f.lsb_spotClass.SelectedItem = "美食.pan"
+            Using New Answers(Path.Combine(target, "other.pan"))
+                Click(f.btnClassOut)
+            End Using
+        End Using
+        Assert.Equal(New String() {"A", "B"}, ccSpot.getSpots(Path.Combine(target, "美食.pan")))
+        Assert.Equal("source", System.IO.File.ReadAllText(Path.Combine(target, "a.jpg")))
     End Sub
 
     <Fact>

@@ -70,9 +70,9 @@ Public Class UpdatePackageTests
         Directory.CreateDirectory(Path.Combine(card, "MelbetecNavi", "photoFile"))
         System.IO.File.WriteAllText(Path.Combine(card, "MelbetecNavi", "fav.dat"), "mine")
         System.IO.File.WriteAllText(Path.Combine(card, "MelbetecNavi", "old.dat"), "old")
-        System.IO.File.WriteAllText(Path.Combine(card, "MelbetecNavi", "NaviList.txt"), "DOWNLOADLIST/V0/Version0/0/A")
+        System.IO.File.WriteAllText(Path.Combine(card, "MelbetecNavi", "NaviList.txt"), "DOWNLOADLIST/V9/Version9/0/A")
         Using f As Spot_Mng = OpenForm()
-            Unpack(f, MakePackage(1, "A"))
+            Unpack(f, MakePackage(10, "A"))
             SendTo(f, card)
             Assert.Equal(card, f.lbl_SDPath.Text)
             Assert.Equal("3", f.lbl_SDFileCnt.Text)
@@ -107,6 +107,17 @@ Public Class UpdatePackageTests
         End Using
         Assert.Equal("map1.dat9", System.IO.File.ReadAllText(Path.Combine(card, "MelbetecMap", "map1.dat")))
         Assert.False(Directory.Exists(Path.Combine(card, "MelbetecNavi")))
+    End Sub
+
+    <Fact>
+    Public Sub UnpackR2OffersToDeleteTheApplicationFileLeftBesideThePackage()
+        Dim exe As String = Path.Combine(work, "update.exe")
+        System.IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SelfExtract.exe"), exe)
+        System.IO.File.WriteAllText(Path.Combine(work, "ap.bin"), "LightAVN 2")
+        Using New Answers()
+            Assert.True(New cls_photo().DeCompress_R2(exe))
+        End Using
+        Assert.False(System.IO.File.Exists(Path.Combine(work, "ap.bin")))
     End Sub
 
     <Fact>
