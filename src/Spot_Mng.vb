@@ -128,8 +128,8 @@ Partial Public Class Spot_Mng
         sfDialog.Filter = "景點檔 (*.pan)|*.pan"
         sfDialog.Title = "請選擇您要匯出的儲存位置"
         If selClassCount > 0 Then
-            ' The first selected class name is put in as the default file name so the chosen
-            ' folder can be recovered from the returned path.
+            ' The first selected class name is put in as the default file name; only the folder
+            ' of the returned path is used.
             sfDialog.FileName = selClasses.Item(0)  '將欲匯出的類別先以預設附加在目的路徑的檔名上
             Dim str_ovrfile As String
             If sfDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
