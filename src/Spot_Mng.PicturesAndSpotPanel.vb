@@ -260,10 +260,7 @@ Partial Public Class Spot_Mng
         i = 0    'this is empty for loop-Indicator
         j = 0    'this is inner for loop-Indicator
         Dim chkPath As String = ""
-        Dim showpicfile2 As String
-        Dim spliter As Char = "|"
-        showpicfile2 = "*.jpg|*.bmp"
-        Dim jpgbmspl() As String = showpicfile2.Split(spliter)
+        Dim picPatterns() As String = {"*.jpg", "*.bmp"}
         Dim str As String = ""
         chkPath = lbl_chkPath.Text.Trim()
         If chkPath = "" Then
@@ -274,8 +271,8 @@ Partial Public Class Spot_Mng
             Exit Sub
         Else
             Dim myDir As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(chkPath)
-            For i = 0 To jpgbmspl.Length - 1
-                Dim myFiles As System.IO.FileInfo() = myDir.GetFiles(jpgbmspl(i))
+            For i = 0 To picPatterns.Length - 1
+                Dim myFiles As System.IO.FileInfo() = myDir.GetFiles(picPatterns(i))
                 For j = 0 To myFiles.Length - 1
                     ' Pictures that IsPicUsed reports as unused get a "*" prefix; used ones are
                     ' listed plainly.
@@ -301,14 +298,14 @@ Partial Public Class Spot_Mng
         lb = sender
         Dim myFont As New Font("Times", 10)
         Dim j As Integer
-        Dim ItemHeight As Single
+        Dim itemTop As Single
         lsb_UnusedPics.DrawMode = DrawMode.OwnerDrawFixed
         ' Each row is the font height plus 10 pixels of padding.
         lb.ItemHeight = CInt(myFont.GetHeight(g)) + 10
         For j = 0 To lb.Items.Count - 1
             If lb.Items.Item(j).ToString().IndexOf("*") = 0 Then
-                g.DrawString(lb.Items.Item(j).ToString(), myFont, Brushes.Red, 0, ItemHeight)
-                ItemHeight += lb.ItemHeight
+                g.DrawString(lb.Items.Item(j).ToString(), myFont, Brushes.Red, 0, itemTop)
+                itemTop += lb.ItemHeight
             End If
         Next
         myFont.Dispose()

@@ -6,14 +6,14 @@ Partial Public Class Spot_Mng
     Private Sub btnNameOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNameOut.Click
 
         Dim intExp As Integer = 0
-        Dim arrSpotDetails As Object
+        Dim spotDetails As Object
         Dim i As Integer = 0
         Dim myHead() As Byte = New Byte(19) {}
         Dim isPan As Boolean = True
         Dim myFSpots() As String = New String() {}
         Dim d_bldgLoc As Integer
-        Dim xmlSpots As String
-        Dim srcFile As String
+        Dim panFile As String
+        Dim desFile As String
         Dim msg_Info As String = ""
         Dim CrtPath As String = ""
         Dim fPhoto As String = ""
@@ -21,9 +21,9 @@ Partial Public Class Spot_Mng
         Dim srcPhoto As String = ""
         Dim msgIdx As Integer
 
-        arrSpotDetails = New Object
-        xmlSpots = ""
-        srcFile = ""
+        spotDetails = New Object
+        panFile = ""
+        desFile = ""
 
         If (d_frmPath = "") Or (fName = "") Then
             MsgBox("請先點選欲匯出景點的路徑與類別")
@@ -51,12 +51,12 @@ Partial Public Class Spot_Mng
                     selText(i) = SpotName(i).ToString().Trim()
                 Next
 
-                xmlSpots = d_frmPath & "\" & fName & ".pan"
+                panFile = d_frmPath & "\" & fName & ".pan"
 
                 sfDialog.FileName = fName
                 If sfDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    srcFile = sfDialog.FileName
-                    Dim fInfo As System.IO.FileInfo = New System.IO.FileInfo(srcFile)
+                    desFile = sfDialog.FileName
+                    Dim fInfo As System.IO.FileInfo = New System.IO.FileInfo(desFile)
                     ' isPan is False when the chosen file name differs from the category name plus
                     ' ".pan". It is passed on to Add and modify.
                     If fInfo.Name <> (fName & ".pan") Then
@@ -65,15 +65,15 @@ Partial Public Class Spot_Mng
 
                     ' The file must exist before getBldgLoc reads it. File.Create returns an open
                     ' stream, which is disposed so the handle is released.
-                    If System.IO.File.Exists(srcFile) Then
+                    If System.IO.File.Exists(desFile) Then
                     Else
-                        System.IO.File.Create(srcFile).Dispose()
+                        System.IO.File.Create(desFile).Dispose()
                     End If
 
                     For i = 0 To msgIdx
                         ' A location greater than zero means the spot already exists in the target
                         ' file. Those names are collected for the overwrite prompt.
-                        If ccSpot.getBldgLoc(srcFile, SpotName(i).ToString().Trim()) > 0 Then
+                        If ccSpot.getBldgLoc(desFile, SpotName(i).ToString().Trim()) > 0 Then
                             msg_Info += SpotName(i).ToString().Trim() & vbCrLf
                         End If
                     Next
@@ -83,9 +83,9 @@ Partial Public Class Spot_Mng
                         ' 若景點群存在，則將內容加入現有的同一檔案中
                         For i = 0 To msgIdx
 
-                            arrSpotDetails = ccSpot.getSpotDetails(xmlSpots, SpotName(i).ToString().Trim())
+                            spotDetails = ccSpot.getSpotDetails(panFile, SpotName(i).ToString().Trim())
 
-                            ccSpot.Add(srcFile, arrSpotDetails, isPan)
+                            ccSpot.Add(desFile, spotDetails, isPan)
                             intExp = intExp + 1
                         Next
 
@@ -107,16 +107,16 @@ Partial Public Class Spot_Mng
 
                             For i = 0 To msgIdx
 
-                                d_bldgLoc = ccSpot.getBldgLoc(srcFile, SpotName(i).ToString().Trim())
-                                arrSpotDetails = ccSpot.getSpotDetails(xmlSpots, SpotName(i).ToString().Trim())
+                                d_bldgLoc = ccSpot.getBldgLoc(desFile, SpotName(i).ToString().Trim())
+                                spotDetails = ccSpot.getSpotDetails(panFile, SpotName(i).ToString().Trim())
                                 If d_bldgLoc > 0 Then
                                     ' 若此筆資料已存在，則更新此筆資料
-                                    ccSpot.modify(d_bldgLoc, srcFile, arrSpotDetails, isPan)
+                                    ccSpot.modify(d_bldgLoc, desFile, spotDetails, isPan)
 
                                     intExp = intExp + 1
                                 Else
                                     ' 若景點不存在，則將內容新增儲存於匯出檔之中
-                                    ccSpot.Add(srcFile, arrSpotDetails, isPan)
+                                    ccSpot.Add(desFile, spotDetails, isPan)
                                     intExp = intExp + 1
                                 End If
 
@@ -130,18 +130,18 @@ Partial Public Class Spot_Mng
                         ElseIf msgResult = MsgBoxResult.No Then
 
                             For i = 0 To msgIdx
-                                d_bldgLoc = ccSpot.getBldgLoc(srcFile, SpotName(i).ToString().Trim())
-                                arrSpotDetails = ccSpot.getSpotDetails(xmlSpots, SpotName(i).ToString().Trim())
+                                d_bldgLoc = ccSpot.getBldgLoc(desFile, SpotName(i).ToString().Trim())
+                                spotDetails = ccSpot.getSpotDetails(panFile, SpotName(i).ToString().Trim())
 
                                 msgResult = MsgBox("是否匯出<" & SpotName(i).ToString().Trim() & ">?", MsgBoxStyle.YesNo)
                                 If msgResult = MsgBoxResult.Yes Then
                                     If d_bldgLoc > 0 Then
                                         ' 若此筆資料已存在，則更新此筆資料
-                                        ccSpot.modify(d_bldgLoc, srcFile, arrSpotDetails, isPan)
+                                        ccSpot.modify(d_bldgLoc, desFile, spotDetails, isPan)
                                         intExp = intExp + 1
                                     Else
                                         ' 若景點不存在，則將內容新增儲存於匯出檔之中
-                                        ccSpot.Add(srcFile, arrSpotDetails, isPan)
+                                        ccSpot.Add(desFile, spotDetails, isPan)
                                         intExp = intExp + 1
                                     End If
 
@@ -162,11 +162,11 @@ Partial Public Class Spot_Mng
                     ' None are copied when the overwrite prompt was cancelled.
                     If msg_Info = "" Or msgResult <> MsgBoxResult.Cancel Then
                         For i = 0 To msgIdx
-                            CrtPath = My.Computer.FileSystem.GetParentPath(srcFile)
-                            arrSpotDetails = ccSpot.getSpotDetails(xmlSpots, selText(i).Trim())
+                            CrtPath = My.Computer.FileSystem.GetParentPath(desFile)
+                            spotDetails = ccSpot.getSpotDetails(panFile, selText(i).Trim())
                             ' The photo file name is stored as bytes and decoded as Big5, then trimmed
                             ' before it is joined to both folders.
-                            fPhoto = System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(arrSpotDetails.nPhoto), Byte())).Trim()
+                            fPhoto = System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(spotDetails.nPhoto), Byte())).Trim()
                             srcPhoto = d_frmPath & "\" & fPhoto
                             desPath = CrtPath & "\" & fPhoto
                             ' A photo already at the destination is kept, not overwritten. A missing
@@ -180,7 +180,7 @@ Partial Public Class Spot_Mng
 
                 ' The spot list is refreshed from the source file even when the save dialog was
                 ' cancelled.
-                upd_spotName(xmlSpots)
+                upd_spotName(panFile)
             Else
                 MsgBox("未選取要匯出的景點資料!")
             End If
@@ -355,7 +355,7 @@ Partial Public Class Spot_Mng
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim fileName As String = ""
-        Dim exePath As String = ""
+        Dim exeDir As String = ""
         Dim fExe As System.IO.FileInfo
         Dim intDeComprs As Integer = 0
         Dim toMapPath As String = ""
@@ -366,7 +366,7 @@ Partial Public Class Spot_Mng
         Dim CrtAPPPath As String = ""
         Dim Msg As String = ""
 
-        exePath = ""
+        exeDir = ""
         fileName = ""
         intDeComprs = 0
         toMapPath = ""
@@ -378,11 +378,11 @@ Partial Public Class Spot_Mng
 
         fExe = My.Computer.FileSystem.GetFileInfo(e.Argument)
 
-        exePath = fExe.DirectoryName
+        exeDir = fExe.DirectoryName
         fileName = fExe.Name
 
-        toMapPath = exePath & "\" & MelbetecMap
-        toNaviPath = exePath & "\" & MelbetecNavi
+        toMapPath = exeDir & "\" & MelbetecMap
+        toNaviPath = exeDir & "\" & MelbetecNavi
 
         ' The checked copies are kept under the all-users application data folder.
         ' BackgroundWorker2 later reads them from there.

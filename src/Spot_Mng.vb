@@ -106,7 +106,7 @@ Partial Public Class Spot_Mng
     End Sub
 
 #Region "匯出類別"
-    Private Sub btnClassOut_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClassOut.Click
+    Private Sub btnClassOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClassOut.Click
         Dim selClassCount As Integer
         Dim selClasses As ListBox.SelectedObjectCollection
         Dim i As Integer, r As Integer

@@ -1396,7 +1396,7 @@ Public Class cls_photo
     ''' <summary>
     ''' Example: two ASCII letters plus one double-byte character give 1 + 1 + 2 = 4.
     ''' </summary>
-    Public Function cntString(sNum As String) As Integer
+    Public Function cntString(sText As String) As Integer
         '        -----------------------------
         ' 程式名稱 : cntString
         ' 功    能 : 計算字串的長度。半型字元計為 1 ，全型字元計為 2。
@@ -1407,8 +1407,8 @@ Public Class cls_photo
 
         Dim i As Integer = 0, wCnt As Integer = 0, w As Char
 
-        For i = 0 To sNum.Length - 1
-            w = sNum.Substring(i, 1)
+        For i = 0 To sText.Length - 1
+            w = sText.Substring(i, 1)
             If getCharLen(w) = 1 Then
                 wCnt = wCnt + 1
             ElseIf getCharLen(w) = 2 Then
@@ -1506,8 +1506,8 @@ Public Class cls_photo
 
         Dim sum_pSize As Long = 0 ' MelbetecMap資料夾與檔案大小總和
         Dim sum_nSize As Long = 0 ' MelbetecNavi資料夾與檔案大小總和
-        Dim CSfi As FileInfo
-        Dim CAfi As FileInfo
+        Dim mapFi As FileInfo
+        Dim naviFi As FileInfo
         Dim ifEnough As Boolean = True
 
         Dim sum_SDNavi As Long ' 隨身硬碟上PanaNavi資料夾檔案大小總和
@@ -1544,20 +1544,20 @@ Public Class cls_photo
         pPath = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData & "\" & MelbetecMap
         nPath = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData & "\" & MelbetecNavi
 
-        Dim DiCAV As DirectoryInfo = New DirectoryInfo(pPath)
-        Dim DiCCF As DirectoryInfo = New DirectoryInfo(nPath)
+        Dim mapDir As DirectoryInfo = New DirectoryInfo(pPath)
+        Dim naviDir As DirectoryInfo = New DirectoryInfo(nPath)
 
-        If DiCAV.Exists Then
-            Dim SubCS = DiCAV.GetFiles("*.*", SearchOption.AllDirectories)
-            For Each CSfi In SubCS
-                sum_pSize = sum_pSize + CSfi.Length
+        If mapDir.Exists Then
+            Dim mapFiles = mapDir.GetFiles("*.*", SearchOption.AllDirectories)
+            For Each mapFi In mapFiles
+                sum_pSize = sum_pSize + mapFi.Length
             Next
         End If
 
-        If DiCCF.Exists Then
-            Dim SubCA = DiCCF.GetFiles("*.*", SearchOption.AllDirectories)
-            For Each CAfi In SubCA
-                sum_nSize = sum_nSize + CAfi.Length
+        If naviDir.Exists Then
+            Dim naviFiles = naviDir.GetFiles("*.*", SearchOption.AllDirectories)
+            For Each naviFi In naviFiles
+                sum_nSize = sum_nSize + naviFi.Length
             Next
         End If
 
