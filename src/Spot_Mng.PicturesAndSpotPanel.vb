@@ -496,7 +496,7 @@ Partial Public Class Spot_Mng
     End Sub
 
     Private Sub nud_3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_3.GotFocus
-        nud_3.Select(0, nud_3.Text.ToString().Length)
+        nud_3.Select(0, nud_3.Text.Length)
     End Sub
 
     Private Sub nud_5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_5.GotFocus
@@ -504,7 +504,7 @@ Partial Public Class Spot_Mng
     End Sub
 
     Private Sub nud_6_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud_6.GotFocus
-        nud_6.Select(0, nud_6.Text.ToString().Length)  '按tab鍵可直接將值select起來
+        nud_6.Select(0, nud_6.Text.Length)  '按tab鍵可直接將值select起來
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

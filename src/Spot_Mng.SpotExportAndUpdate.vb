@@ -166,7 +166,7 @@ Partial Public Class Spot_Mng
                             spotDetails = ccSpot.getSpotDetails(panFile, selText(i).Trim())
                             ' The photo file name is stored as bytes and decoded as Big5, then trimmed
                             ' before it is joined to both folders.
-                            fPhoto = System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(spotDetails.nPhoto), Byte())).Trim()
+                            fPhoto = System.Text.Encoding.GetEncoding("BIG5").GetString(ccSpot.get_SpaceByte(spotDetails.nPhoto)).Trim()
                             srcPhoto = d_frmPath & "\" & fPhoto
                             desPath = CrtPath & "\" & fPhoto
                             ' A photo already at the destination is kept, not overwritten. A missing
@@ -195,7 +195,7 @@ Partial Public Class Spot_Mng
 
     Private Sub btn_deComprs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_deComprs.Click
 
-        Dim fPath As String = Me.txt_Loc.Text.ToString().Trim()
+        Dim fPath As String = Me.txt_Loc.Text.Trim()
 
         ' 刪除資料
         Call del_Info(1)

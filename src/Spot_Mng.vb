@@ -131,7 +131,6 @@ Partial Public Class Spot_Mng
             ' The first selected class name is put in as the default file name; only the folder
             ' of the returned path is used.
             sfDialog.FileName = selClasses.Item(0)  '將欲匯出的類別先以預設附加在目的路徑的檔名上
-            Dim str_ovrfile As String
             If sfDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The target folder is the returned path up to its last separator, whatever file name
                 ' was typed. For example, "E:\photoFile\Food.pan" gives "E:\photoFile\", and every
@@ -381,7 +380,7 @@ Partial Public Class Spot_Mng
     End Sub
 
     Private Sub btnBrwsPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrwsPic.Click
-        Dim fullPicPath As String = "", fullPicName As String = "", picName As String = txt_PhotoName.Text.ToString.Trim
+        Dim fullPicPath As String = "", fullPicName As String = "", picName As String = txt_PhotoName.Text.Trim
         Dim picLoc As String = ""
         ofDialog.InitialDirectory = "c:\"
         ofDialog.Filter = "影像檔 (*.BMP;*.JPG)|*.BMP;*.JPG" '限制開檔檔副檔名
@@ -427,7 +426,7 @@ Partial Public Class Spot_Mng
     ''' clears the picture.
     ''' </summary>
     Private Sub txt_PhotoName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_PhotoName.LostFocus
-        Dim picName As String = Me.txt_PhotoName.Text.ToString.Trim
+        Dim picName As String = Me.txt_PhotoName.Text.Trim
         Dim picPath As String = "", picLoc As String = ""
         If picName = "" Then
             If Not Me.pcb_BrwsPic.Image Is Nothing Then

@@ -739,7 +739,7 @@ Public Class cls_photo
                 Array.Clear(echLine, 0, 3)
 
                 ' 從第二行開始的內容
-                echLine = dlReader.ReadLine().ToString().Split("/")
+                echLine = dlReader.ReadLine().Split("/")
 
                 ' 將檔案路徑讀入paths()
                 i = paths.Length
@@ -860,7 +860,7 @@ Public Class cls_photo
             Array.Clear(echLine, 0, 3)
 
             ' 從第二行開始的內容
-            echLine = NaviFilesReader.ReadLine().ToString().Split("/")
+            echLine = NaviFilesReader.ReadLine().Split("/")
 
             ' 每行的版本號碼
             If chk_echFileInfo(fileName, echLine) = False Then
@@ -930,7 +930,7 @@ Public Class cls_photo
             Array.Clear(echLine, 0, 3)
 
             ' 從第二行開始的內容
-            echLine = NaviFilesReader.ReadLine().ToString().Split("/")
+            echLine = NaviFilesReader.ReadLine().Split("/")
 
             ' 每行的版本號碼
             If chk_echFileInfo(fullPath, echLine) = False Then
@@ -963,7 +963,6 @@ Public Class cls_photo
 
         ' Declare Conditions & Variables
         Dim exeName As String = ""
-        Dim myPath As String = exePath
         Dim achPath As String = ""
         Dim locPath As String = ""
         Dim checkVar As String = ""
@@ -971,7 +970,7 @@ Public Class cls_photo
         Dim destNavi As String = ""
 
         Dim fi As System.IO.FileInfo
-        fi = My.Computer.FileSystem.GetFileInfo(myPath)
+        fi = My.Computer.FileSystem.GetFileInfo(exePath)
 
         ' 取得資料夾完整名稱和exe檔案名稱字串
         achPath = fi.DirectoryName
@@ -1036,7 +1035,6 @@ Public Class cls_photo
 
         ' Declare Conditions & Variables
         Dim exeName As String = ""
-        Dim myPath As String = exePath
         Dim achPath As String = ""
         Dim locPath As String = ""
         Dim checkVar As String = ""
@@ -1049,7 +1047,7 @@ Public Class cls_photo
         Dim lstDir As ReadOnlyCollection(Of String)
 
         Dim fi As System.IO.FileInfo
-        fi = My.Computer.FileSystem.GetFileInfo(myPath)
+        fi = My.Computer.FileSystem.GetFileInfo(exePath)
 
         ' 取得資料夾完整名稱和exe檔案名稱字串
         achPath = fi.DirectoryName

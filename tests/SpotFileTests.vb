@@ -46,7 +46,7 @@ Public Module TestData
 
     ' The photo name as btnNameOut decodes it.
     Public Function PhotoOf(ByVal ccSpot As cls_MySpot, ByVal details As Object) As String
-        Return System.Text.Encoding.GetEncoding("BIG5").GetString(CType(ccSpot.get_SpaceByte(details.nPhoto), Byte())).Trim()
+        Return System.Text.Encoding.GetEncoding("BIG5").GetString(ccSpot.get_SpaceByte(details.nPhoto)).Trim()
     End Function
 End Module
 
